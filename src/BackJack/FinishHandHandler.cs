@@ -1,0 +1,7 @@
+namespace BackJack
+{
+    /// <summary>
+    /// Delegate for finish hand
+    /// </summary>
+    public delegate void FinishHandHandler();
+}

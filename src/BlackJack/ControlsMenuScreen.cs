@@ -1,0 +1,62 @@
+using Microsoft.Xna.Framework;
+using Microsoft.Xna.Framework.Content;
+using Microsoft.Xna.Framework.Graphics;
+using Microsoft.Xna.Framework.Input;
+using Microsoft.Xna.Framework.Input.Touch;
+using Microsoft.Xna.Framework.Media;
+
+namespace BlackJack
+{
+    // MenuScreen class created by tutorial
+    class ControlsMenuScreen : MenuScreen
+    {
+        ContentManager content;
+        Texture2D backgroundTexture;
+
+        /// <summary>
+        /// Its only entry is Back, which exits through OnCancel.
+        /// </summary>
+        public ControlsMenuScreen()
+            : base("Controls")
+        {
+            MenuEntry backMenuEntry = new MenuEntry("Back");
+
+            backMenuEntry.Selected += OnCancel;
+
+            MenuEntries.Add(backMenuEntry);
+        }
+
+        //Loads images for the background
+        public override void LoadContent()
+        {
+            // Created once and reused if LoadContent runs again.
+            if (content == null)
+                content = new ContentManager(ScreenManager.Game.Services, "Content");
+
+            backgroundTexture = content.Load<Texture2D>("Sprites\\BlackjackControls");
+        }
+
+        //Draws background images
+        public override void Draw(GameTime gameTime)
+        {
+            Microsoft.Xna.Framework.Graphics.SpriteBatch spriteBatch = ScreenManager.SpriteBatch;
+            Microsoft.Xna.Framework.Graphics.Viewport viewport = ScreenManager.GraphicsDevice.Viewport;
+            //seems generic viewport rect
+            Microsoft.Xna.Framework.Rectangle fullscreen = new Microsoft.Xna.Framework.Rectangle(0, 0, viewport.Width, viewport.Height);
+
+            byte fade = TransitionAlpha;
+
+            spriteBatch.Begin();
+
+            // A grey tint darkens the picture toward black during transitions.
+            spriteBatch.Draw(backgroundTexture, fullscreen,
+                             new Color(fade, fade, fade));
+
+            spriteBatch.End();
+
+            // Called after End, because the base Draw begins its own batch.
+            base.Draw(gameTime);
+        }
+
+    }
+}

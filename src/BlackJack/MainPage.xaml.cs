@@ -1,0 +1,9 @@
+using System.Windows;
+using Microsoft.Phone.Controls;
+
+namespace BlackJack
+{
+    public partial class MainPage : PhoneApplicationPage
+    {
+    }
+}
