@@ -692,7 +692,7 @@ namespace BlackJack
             {
                 // The file names run BJ_1.txt to BJ_10.txt, one for each up-card value, loaded
                 // into slots 0 to 9.
-                String pathF = "Content\\BJ_" + i.ToString() + ".txt"; //construct the filename for one of the ten files needed.
+                String pathF = "Content/BJ_" + i.ToString() + ".txt"; //construct the filename for one of the ten files needed.
                 using (StreamReader streamReader = File.OpenText(pathF)) //load the datafile
                 {
                     prob.readFile(streamReader, i - 1); //read the datafile

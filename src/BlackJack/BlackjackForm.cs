@@ -254,9 +254,9 @@ namespace Blackjack {
 						if (e.Button == MouseButtons.Left) {
 							Stand = true;
 							Invalidate();
-							// On surrender, half the bet is returned to the budget, for example 12
-							// on a bet of 25. Integer division drops any odd unit.
-							UserBudget += UserBet / 2;
+							// On surrender, half the bet is lost and half comes back, for example 12
+							// off the budget on a bet of 25. Integer division drops any odd unit.
+							UserBudget -= UserBet / 2;
 							UserLosses++;
 							DialogResult = MessageBox.Show("Play Again?",
 								"You Surrendered", MessageBoxButtons.YesNo,
@@ -312,7 +312,7 @@ namespace Blackjack {
 					GameCardsdll.DrawCardBack(hDC, Column - 37, Row + 1, CardBack);
 					GameCardsdll.DrawCardBack(hDC, Column - 35, Row + 2, CardBack);
 					GameCardsdll.DrawCardBack(hDC, Column - 33, Row + 3, CardBack);
-				} else if (UserCard[2] == -1 || UserCard[4] == -1) {
+				} else if (UserCard[2] == -1 || UserCard[3] == -1) {
 					GameCardsdll.DrawCardBack(hDC, Column - 39, Row,     CardBack);
 					GameCardsdll.DrawCardBack(hDC, Column - 37, Row + 1, CardBack);
 					GameCardsdll.DrawCardBack(hDC, Column - 35, Row + 2, CardBack);
@@ -566,10 +566,10 @@ namespace Blackjack {
 		}
 
 		private void MenuGameNewClick(object sender, EventArgs e) {
-			// Quitting a hand before a third card refunds half the bet, the same as a surrender.
+			// Quitting a hand before a third card costs half the bet, the same as a surrender.
 			// Any unfinished hand counts as a loss.
 			if (UserCard[2] == -1 && !Stand) {
-				UserBudget += UserBet / 2;
+				UserBudget -= UserBet / 2;
 			}
 			if (!Stand) {
 				UserLosses++;

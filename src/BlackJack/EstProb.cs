@@ -290,7 +290,7 @@ namespace BlackJack
 
                             // With the hole card known, a row counts fully if it matches and not
                             // at all otherwise.
-                            if ((j == 2) && (holeCard > 0))
+                            if ((j == 0) && (holeCard > 0))
                             {
                                 if (v == holeCard) { cp = 1; }
                                 else { cp = 0; }

@@ -13,6 +13,7 @@ Partial Class Form1
     End Sub
 
     'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -26,6 +27,7 @@ Partial Class Form1
     Friend WithEvents Player As System.Windows.Forms.GroupBox
     Friend WithEvents lblComputerCard1 As System.Windows.Forms.Label
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents cmdHit As System.Windows.Forms.Button
     Friend WithEvents cmdStand As System.Windows.Forms.Button

@@ -16,6 +16,7 @@ Partial Class Form1
     End Sub
 
     'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -397,6 +398,7 @@ Partial Class Form1
     Friend WithEvents You1 As System.Windows.Forms.PictureBox
     Friend WithEvents totallbl As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Bet20BTN As System.Windows.Forms.Button
     Friend WithEvents Bet10BTN As System.Windows.Forms.Button
     Friend WithEvents Bet5BTN As System.Windows.Forms.Button
@@ -407,7 +409,9 @@ Partial Class Form1
     Friend WithEvents Dealbtn As System.Windows.Forms.Button
     Friend WithEvents Msglbl As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents helpBtn As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
 
 End Class

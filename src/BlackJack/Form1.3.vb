@@ -146,7 +146,7 @@ Public Class Form1
         cardDeck(22).pic = My.Resources._22
         cardDeck(21).value = 9
         cardDeck(21).pic = My.Resources._21
-        cardDeck(20).value = 9
+        cardDeck(20).value = 10
         cardDeck(20).pic = My.Resources._20
         cardDeck(19).value = 10
         cardDeck(19).pic = My.Resources._19
@@ -169,7 +169,7 @@ Public Class Form1
         cardDeck(10).value = 10
         cardDeck(10).pic = My.Resources._10
         cardDeck(9).value = 10
-        cardDeck(9).pic = My.Resources._19
+        cardDeck(9).pic = My.Resources._9
         cardDeck(8).value = 10
         cardDeck(8).pic = My.Resources._8
         cardDeck(7).value = 10

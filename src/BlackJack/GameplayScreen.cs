@@ -1028,7 +1028,7 @@ namespace BlackJack
             // fails to load.
             for (int i = 1; i < 11; i++)
             {
-                String fName = "Content\\BJ_" + i + ".txt";
+                String fName = "Content/BJ_" + i + ".txt";
                 using (StreamReader f = File.OpenText(fName))
                 {
                     prob.readFile(f, i - 1);

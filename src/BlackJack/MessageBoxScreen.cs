@@ -155,7 +155,7 @@ namespace BlackJack
                                                     (int)textSize.X + 64, 
                                                     (int)textSize.Y + 32);
             // button images
-            Color tColor = new Color(255, 255, 255, TransitionAlpha);
+            Color tColor = new Color(255, 255, 255, (int)TransitionAlpha);
             // The A button sits 32 pixels in and 48 down from the text's top-left. The B button
             // goes 45 pixels lower.
             Rectangle buttonD = new Rectangle((int)textPosition.X + 32, (int)textPosition.Y + 48, 40, 40);

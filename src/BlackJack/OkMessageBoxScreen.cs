@@ -135,13 +135,13 @@ namespace BlackJack
             Rectangle back = new Rectangle((int)textPosition.X - 32, (int)textPosition.Y - 16, (int)textSize.X + 64, (int)textSize.Y + 32);
             // Background and icon alpha follow TransitionAlpha, so they fade with the 0.2 s
             // transition. The text itself is drawn in solid black.
-            Color backC = new Color(255, 255, 255, TransitionAlpha);
+            Color backC = new Color(255, 255, 255, (int)TransitionAlpha);
 
             // The icon is 40x40, placed 32 px in from the text's left and 101 px below its top. It
             // has to line up with the gap left before "- Main Menu".
             Rectangle AButtonRect = new Rectangle((int)textPosition.X + 32, (int)textPosition.Y + 96+5, 40, 40);
 
-            Color messageC = new Color(255, 255, 255, TransitionAlpha);
+            Color messageC = new Color(255, 255, 255, (int)TransitionAlpha);
 
             // Draw the background rectangle.
             spriteBatch.Begin();

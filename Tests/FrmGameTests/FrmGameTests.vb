@@ -1,0 +1,145 @@
+Imports BlackJack
+
+' Drives the windows the program itself uses: the default instances My.Forms.frmGame and My.Forms.Betting.
+Public Class FrmGameTests
+    Implements IDisposable
+    Private ReadOnly game As frmGame = My.Forms.frmGame
+    Private ReadOnly bets As Betting = My.Forms.Betting
+
+    Private WithEvents boxes As New Timer With {.Interval = 20, .Enabled = True}
+    Private said As String
+
+    Public Sub New()
+        chips = 2000
+        bet = 0
+        game.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        boxes.Dispose()
+        My.Forms.frmGame = Nothing
+        My.Forms.Betting = Nothing
+    End Sub
+
+    ' Seeds Rnd so that, after skip draws (Play and Restart first pick eight colours), the next
+    ' draws Int(Rnd() * 13) + 1 are these ranks.
+    Private Shared Sub Deal(skip As Integer, ParamArray cards As Integer())
+        Dim s = 0
+        Do
+            s += 1
+            Rnd(-s)
+            For i = 1 To skip : Rnd() : Next
+        Loop Until cards.All(Function(c) Int(Rnd() * 13) + 1 = c)
+        Rnd(-s)
+    End Sub
+
+    ' Closes each (modal) message box as it opens, keeping the text of the last one.
+    Private Sub CloseBoxes(sender As Object, e As EventArgs) Handles boxes.Tick
+        For Each box In Application.OpenForms.OfType(Of Form).Where(Function(b) b.Modal).ToArray()
+            said = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
+            box.Close()
+        Next
+    End Sub
+
+    Private Sub PlayAndBet50(ParamArray cards As Integer())
+        Deal(8, cards)
+        game.btnPlay.PerformClick()
+        bets.rbtn50.Checked = True
+        bets.btnBet.PerformClick()
+    End Sub
+
+    Private Function InFront(a As Control, b As Control) As Boolean
+        Return game.Controls.GetChildIndex(a) < game.Controls.GetChildIndex(b)
+    End Function
+
+    <Fact> Public Sub PlayDealsTwoCardsAndOpensBetting()
+        Deal(8, 13, 1)
+        game.btnPlay.PerformClick()
+        Assert.Null(said)
+        Assert.Equal({"K", "A", "14"}, {game.lblD1.Text, game.lblD2.Text, game.lblTotal.Text})
+        Assert.True(bets.Visible AndAlso Not game.Visible)
+        Assert.True(InFront(game.btnHit, game.picHide2) AndAlso InFront(game.picHide1, game.btnPlay))
+    End Sub
+
+    <Theory, InlineData(50), InlineData(100), InlineData(200), InlineData(500)>
+    Public Sub BetSetsTheAmountAndShowsTheSameTable(amount As Integer)
+        Deal(8, 2, 3)
+        game.btnPlay.PerformClick()
+        DirectCast(bets.GroupBox1.Controls("rbtn" & amount), RadioButton).Checked = True
+        bets.btnBet.PerformClick()
+        Assert.Equal(amount, bet)
+        Assert.True(game.Visible AndAlso Not bets.Visible)
+        Assert.Equal("5", game.lblTotal.Text)
+    End Sub
+
+    <Fact> Public Sub BetWithNoAmountChosenAsksForOne()
+        Deal(8, 2, 3)
+        game.btnPlay.PerformClick()
+        For Each r In bets.GroupBox1.Controls.OfType(Of RadioButton)() : r.Checked = False : Next
+        bets.btnBet.PerformClick()
+        Assert.Equal("Please choose an amount to bet", said)
+        Assert.True(bets.Visible AndAlso Not game.Visible)
+    End Sub
+
+    <Theory>
+    <InlineData("Blackjack! You win! +50", 2050, 10, 5, 6)>
+    <InlineData("Bust -50", 1950, 10, 5, 9)>
+    <InlineData("Rule of five! You win! +50", 2050, 2, 3, 2, 3, 4)>
+    <InlineData("Blackjack! You win! +50", 2050, 2, 3, 4, 5, 7)>
+    Public Sub HitDealsCards3To5AndEndsTheHandAt21OrOver(message As String, chipsAfter As Integer, ParamArray cards As Integer())
+        PlayAndBet50(cards)
+        For i = 3 To cards.Length : game.btnHit.PerformClick() : Next
+        Assert.Equal(message, said)
+        Assert.Equal(CStr(cards.Sum()), game.lblTotal.Text)
+        Assert.Equal(CStr(cards.Last()), If(cards.Length = 3, game.lblD3, game.lblD5).Text)
+        Assert.Equal("Chips: " & chipsAfter, game.lblChips.Text)
+        Assert.Equal(chipsAfter, chips)
+        Assert.True(InFront(game.picHide3, game.btnHit) AndAlso InFront(game.btnRestart, game.picHide1))
+    End Sub
+
+    <Theory>
+    <InlineData("You win! +50", 2050, "17", 10, 9, 10, 7)>
+    <InlineData("You lose! -50", 1950, "19", 10, 7, 10, 9)>
+    <InlineData("Push (tie)", 2000, "18", 10, 8, 10, 8)>
+    <InlineData("Dealer bust. You win! +50", 2050, "28", 10, 8, 5, 10, 13)>
+    Public Sub StandShowsTheDealersCardsAndSettlesTheBet(message As String, chipsAfter As Integer, dealerTotal As String, ParamArray cards As Integer())
+        PlayAndBet50(cards)
+        game.btnStand.PerformClick()
+        Assert.Equal(message, said)
+        Assert.Equal({CStr(cards(2)), CStr(cards(3)), dealerTotal}, {game.lblDe1.Text, game.lblDe2.Text, game.lblDTotal.Text})
+        Assert.Equal(cards.Length = 5, InFront(game.lblDe3, game.picHide1))
+        Assert.Equal("Chips: " & chipsAfter, game.lblChips.Text)
+        Assert.True(InFront(game.picHide3, game.btnStand) AndAlso InFront(game.btnRestart, game.picHide1))
+    End Sub
+
+    <Fact> Public Sub RestartDealsANewHandThroughBetting()
+        PlayAndBet50(2, 3, 4)
+        game.btnHit.PerformClick()
+        Deal(8, 5, 6, 7)
+        game.btnRestart.PerformClick()
+        Assert.True(bets.Visible AndAlso Not game.Visible)
+        Assert.Equal({"5", "6", "11"}, {game.lblD1.Text, game.lblD2.Text, game.lblTotal.Text})
+        Assert.True(InFront(game.picHide1, game.btnRestart) AndAlso InFront(game.picHide2, game.lblD3))
+        bets.btnBet.PerformClick()
+        game.btnHit.PerformClick()
+        Assert.Equal({"7", "18"}, {game.lblD3.Text, game.lblTotal.Text})
+    End Sub
+
+    <Theory, InlineData("Bust -50", 1950, 12, 13), InlineData("Blackjack! You win! +50", 2050, 10, 11)>
+    Public Sub RestartsTwoCardsCanEndTheHandAtOnce(message As String, chipsAfter As Integer, card1 As Integer, card2 As Integer)
+        PlayAndBet50(2, 3)
+        Deal(8, card1, card2)
+        game.btnRestart.PerformClick()
+        Assert.Equal(message, said)
+        Assert.Equal(chipsAfter, chips)
+    End Sub
+
+    <Fact> Public Sub RestartWithNoChipsLeftShowsOutOfChips()
+        PlayAndBet50(2, 3)
+        chips = 0
+        game.btnRestart.PerformClick()
+        Assert.Equal(0, game.Controls.GetChildIndex(game.lblOut))
+        Assert.True(InFront(game.picHide1, game.btnRestart) AndAlso game.Visible AndAlso Not bets.Visible)
+    End Sub
+End Class
