@@ -7,7 +7,13 @@ Public Class FrmGameTests
     Private ReadOnly bets As Betting = My.Forms.Betting
 
     Private WithEvents boxes As New Timer With {.Interval = 20, .Enabled = True}
+    Private WithEvents betting As New Timer With {.Interval = 20, .Enabled = True}
     Private said As String
+    ' The amounts to choose in the (modal) Betting window, in turn (0: Bet with none chosen; 50
+    ' once they run out), and the cards to seed just before each choice.
+    Private ReadOnly amounts As New Queue(Of Integer)
+    Private dealAtBet As Integer()
+    Private gameHiddenWhileBetting As Boolean
 
     Public Sub New()
         chips = 2000
@@ -18,6 +24,7 @@ Public Class FrmGameTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         boxes.Dispose()
+        betting.Dispose()
         My.Forms.frmGame = Nothing
         My.Forms.Betting = Nothing
     End Sub
@@ -36,50 +43,60 @@ Public Class FrmGameTests
 
     ' Closes each (modal) message box as it opens, keeping the text of the last one.
     Private Sub CloseBoxes(sender As Object, e As EventArgs) Handles boxes.Tick
-        For Each box In Application.OpenForms.OfType(Of Form).Where(Function(b) b.Modal).ToArray()
+        For Each box In Application.OpenForms.OfType(Of Form).Where(Function(b) b.Modal AndAlso b IsNot bets).ToArray()
             said = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
             box.Close()
         Next
     End Sub
 
-    Private Sub PlayAndBet50(ParamArray cards As Integer())
-        Deal(8, cards)
-        game.btnPlay.PerformClick()
-        bets.rbtn50.Checked = True
+    ' Answers Betting as a player would; Play has called Randomize by then, so cards seeded here
+    ' are the ones dealt after the bet.
+    Private Sub ChooseBet(sender As Object, e As EventArgs) Handles betting.Tick
+        If Not (bets.Visible AndAlso bets.Modal) Then Return
+        gameHiddenWhileBetting = Not game.Visible
+        If dealAtBet IsNot Nothing Then Deal(8, dealAtBet) : dealAtBet = Nothing
+        Dim amount = If(amounts.Count > 0, amounts.Dequeue(), 50)
+        For Each r In bets.GroupBox1.Controls.OfType(Of RadioButton)() : r.Checked = r.Name = "rbtn" & amount : Next
         bets.btnBet.PerformClick()
+    End Sub
+
+    Private Sub PlayAndBet50(ParamArray cards As Integer())
+        dealAtBet = cards
+        game.btnPlay.PerformClick()
     End Sub
 
     Private Function InFront(a As Control, b As Control) As Boolean
         Return game.Controls.GetChildIndex(a) < game.Controls.GetChildIndex(b)
     End Function
 
-    <Fact> Public Sub PlayDealsTwoCardsAndOpensBetting()
-        Deal(8, 13, 1)
+    <Fact> Public Sub PlayOpensBettingThenDealsTwoNewCards()
+        Rnd(-1)
+        For i = 1 To 10 : Rnd() : Next
+        Dim unseeded = Rnd()
+        Rnd(-1)
         game.btnPlay.PerformClick()
-        Assert.Null(said)
-        Assert.Equal({"K", "A", "14"}, {game.lblD1.Text, game.lblD2.Text, game.lblTotal.Text})
-        Assert.True(bets.Visible AndAlso Not game.Visible)
+        Assert.NotEqual(unseeded, Rnd())                ' Randomize: each start deals other cards
+        Assert.True(gameHiddenWhileBetting AndAlso game.Visible AndAlso game.Enabled AndAlso Not bets.Visible)
+        Dim rank = Function(l As Label) Array.IndexOf({"", "A", "2", "3", "4", "5", "6", "7", "8", "9", "10", "J", "Q", "K"}, l.Text)
+        Assert.Equal(CStr(rank(game.lblD1) + rank(game.lblD2)), game.lblTotal.Text)
         Assert.True(InFront(game.btnHit, game.picHide2) AndAlso InFront(game.picHide1, game.btnPlay))
     End Sub
 
     <Theory, InlineData(50), InlineData(100), InlineData(200), InlineData(500)>
     Public Sub BetSetsTheAmountAndShowsTheSameTable(amount As Integer)
-        Deal(8, 2, 3)
-        game.btnPlay.PerformClick()
-        DirectCast(bets.GroupBox1.Controls("rbtn" & amount), RadioButton).Checked = True
-        bets.btnBet.PerformClick()
+        amounts.Enqueue(amount)
+        PlayAndBet50(2, 3)
         Assert.Equal(amount, bet)
         Assert.True(game.Visible AndAlso Not bets.Visible)
         Assert.Equal("5", game.lblTotal.Text)
     End Sub
 
     <Fact> Public Sub BetWithNoAmountChosenAsksForOne()
-        Deal(8, 2, 3)
-        game.btnPlay.PerformClick()
-        For Each r In bets.GroupBox1.Controls.OfType(Of RadioButton)() : r.Checked = False : Next
-        bets.btnBet.PerformClick()
+        amounts.Enqueue(0)
+        amounts.Enqueue(200)
+        PlayAndBet50(2, 3)
         Assert.Equal("Please choose an amount to bet", said)
-        Assert.True(bets.Visible AndAlso Not game.Visible)
+        Assert.Equal(200, bet)
     End Sub
 
     <Theory>
@@ -116,20 +133,21 @@ Public Class FrmGameTests
     <Fact> Public Sub RestartDealsANewHandThroughBetting()
         PlayAndBet50(2, 3, 4)
         game.btnHit.PerformClick()
-        Deal(8, 5, 6, 7)
+        dealAtBet = {5, 6, 7}
         game.btnRestart.PerformClick()
-        Assert.True(bets.Visible AndAlso Not game.Visible)
+        Assert.True(gameHiddenWhileBetting AndAlso game.Visible AndAlso game.Enabled)
         Assert.Equal({"5", "6", "11"}, {game.lblD1.Text, game.lblD2.Text, game.lblTotal.Text})
         Assert.True(InFront(game.picHide1, game.btnRestart) AndAlso InFront(game.picHide2, game.lblD3))
-        bets.btnBet.PerformClick()
         game.btnHit.PerformClick()
         Assert.Equal({"7", "18"}, {game.lblD3.Text, game.lblTotal.Text})
     End Sub
 
-    <Theory, InlineData("Bust -50", 1950, 12, 13), InlineData("Blackjack! You win! +50", 2050, 10, 11)>
-    Public Sub RestartsTwoCardsCanEndTheHandAtOnce(message As String, chipsAfter As Integer, card1 As Integer, card2 As Integer)
+    ' The hand after Restart settles with the amount chosen for it, not the last hand's bet.
+    <Theory, InlineData("Bust -500", 1500, 12, 13), InlineData("Blackjack! You win! +500", 2500, 10, 11)>
+    Public Sub RestartsTwoCardsEndTheHandWithTheBetJustChosen(message As String, chipsAfter As Integer, card1 As Integer, card2 As Integer)
         PlayAndBet50(2, 3)
-        Deal(8, card1, card2)
+        dealAtBet = {card1, card2}
+        amounts.Enqueue(500)
         game.btnRestart.PerformClick()
         Assert.Equal(message, said)
         Assert.Equal(chipsAfter, chips)

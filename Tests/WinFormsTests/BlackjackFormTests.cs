@@ -179,6 +179,15 @@ public class BlackjackFormTests : IDisposable {
 	}
 
 	[Fact]
+	public void SurrenderWithTheWholeBudgetBetLeavesNoDebt() {
+		Start("375");
+		Deck();
+		Do(() => Dealer(MouseButtons.Left), Press(DialogResult.Yes));
+		Assert.Equal(0, BlackjackForm.UserBudget);
+		Assert.Equal(375 - 375 / 2, BlackjackForm.UserBet);
+	}
+
+	[Fact]
 	public void RightClickOnDealerAceOrTenBuysInsurance() {
 		Start();
 		Deck();

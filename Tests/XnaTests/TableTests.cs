@@ -158,6 +158,20 @@ namespace XnaTests
         }
 
         [Fact]
+        public void ASplitHandStoodOnOneCardIsJudgedOnThatCard()
+        {
+            t.Deal();
+            TestTable.Give(t.Player, 11, 1);
+            TestTable.Give(t.House, 10, 10);
+            t.Press(Keys.P);
+            t.Press(Keys.S);                                   // the odds probe the lone ace
+            t.Press(Keys.S);
+            t.Until(() => t.F<bool>("winnerPicked"));
+            Assert.Equal(11, t.Split.score);
+            Assert.Equal(900, t.Money.money);                  // J and A both lose to 20
+        }
+
+        [Fact]
         public void TRunsTheSimulationOnTheTableShoe()
         {
             t.Deal();
@@ -206,7 +220,7 @@ namespace XnaTests
 
         [Theory]
         [InlineData(new[] { 1, 13 }, new[] { 10, 1 }, "push", 0)]      // both blackjack
-        [InlineData(new[] { 1, 13 }, new[] { 10, 10 }, "playerWins", 50)]
+        [InlineData(new[] { 1, 13 }, new[] { 10, 10 }, "playerWins", 75)]      // blackjack pays 3:2
         [InlineData(new[] { 10, 8, 5 }, new[] { 10, 6, 9 }, "houseWins", -50)] // player bust first
         [InlineData(new[] { 10, 8 }, new[] { 10, 9 }, "houseWins", -50)]
         [InlineData(new[] { 10, 8 }, new[] { 10, 6, 9 }, "playerWins", 50)]    // house bust

@@ -679,8 +679,9 @@ namespace BlackJack
                     }
                 }
             }
-            // The player score is worked out again, in case tempAdd changed it.
+            // The player and split scores are worked out again, in case tempAdd changed them.
             player.CalcScore();
+            split.CalcScore();
 
         }
 
@@ -791,7 +792,7 @@ namespace BlackJack
             else if (h.blackJack == true) //player has black jack, house doesn't have black jack. Player wins 3:2
             {
                 playerWins = true;
-                money.win();
+                money.winBlackjack();
             }
             else if (h.bust == true) //check bust first - doesn't matter if there is player black jack or not. 
             {

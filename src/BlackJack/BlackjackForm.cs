@@ -257,6 +257,10 @@ namespace Blackjack {
 							// On surrender, half the bet is lost and half comes back, for example 12
 							// off the budget on a bet of 25. Integer division drops any odd unit.
 							UserBudget -= UserBet / 2;
+							if (UserBudget < 0) {
+								UserBet += (int)UserBudget;
+								UserBudget = 0;
+							}
 							UserLosses++;
 							DialogResult = MessageBox.Show("Play Again?",
 								"You Surrendered", MessageBoxButtons.YesNo,
@@ -570,6 +574,10 @@ namespace Blackjack {
 			// Any unfinished hand counts as a loss.
 			if (UserCard[2] == -1 && !Stand) {
 				UserBudget -= UserBet / 2;
+				if (UserBudget < 0) {
+					UserBet += (int)UserBudget;
+					UserBudget = 0;
+				}
 			}
 			if (!Stand) {
 				UserLosses++;

@@ -28,8 +28,11 @@ Public Class frmGame
     ''' filling from the third slot.
     ''' </summary>
     Private Sub btnPlay_Click(sender As Object, e As EventArgs) Handles btnPlay.Click
+        Randomize()
         Me.Hide()
-        Betting.Show()
+        Betting.ShowDialog()
+        ' Under Mono a dialog ended by Hide leaves the other windows disabled.
+        Me.Enabled = True
         number1 = 0
         number2 = 0
         number3 = 0
@@ -233,7 +236,8 @@ Public Class frmGame
     Private Sub btnRestart_Click(sender As Object, e As EventArgs) Handles btnRestart.Click
         If chips > 0 Then
             Me.Hide()
-            Betting.Show()
+            Betting.ShowDialog()
+            Me.Enabled = True
             total = 0
             dealerTotal = 0
             picHide3.SendToBack()
