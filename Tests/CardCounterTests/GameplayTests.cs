@@ -131,7 +131,9 @@ public class GameplayTests : Harness
         Press(Keys.P);
         Assert.Single(Hand("player").cards);
         Assert.Single(Hand("split").cards);
-        Press(Keys.H, Keys.S);
+        Press(Keys.H);
+        Deal(Hand("player"), 8, 8);
+        Press(Keys.P, Keys.S);                    // no second split
         Assert.Equal("splitTurn", Turn);
         Press(Keys.H, Keys.S);
         Assert.Equal("houseTurn", Turn);
@@ -161,6 +163,21 @@ public class GameplayTests : Harness
         Step(300);
         Assert.Equal("Insurance Lost", Words("bannerO"));
         Assert.Equal(925, Money.money);
+
+        NextHand();
+        Deal(Hand("player"), 10, 7);
+        Deal(Hand("house"), 9, 1);
+        Press(Keys.S, Keys.I);                    // too late once the hole card shows
+        Step(300);
+        Assert.Equal(875, Money.money);
+    }
+
+    [Fact]
+    public void CSwapsInTheShoesFirstAceOnlyWhileItIsThere()
+    {
+        FreePlay();
+        Press(Keys.C, Keys.C);
+        Assert.Equal(1, Hand("house").cards[1].value);
     }
 
     [Fact]

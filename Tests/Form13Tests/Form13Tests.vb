@@ -112,7 +112,7 @@ Public Class Form13Tests
         Assert.True(f.NewRoundbtn.Enabled AndAlso f.SubmitScore.Enabled)
     End Sub
 
-    <Fact> Public Sub StandShowsTheDealerCardAndTheDealerDrawsOnceUnder17()
+    <Fact> Public Sub StandShowsTheDealerCardAndTheDealerDrawsUnder17()
         Deal({10, 9}, {10, 5})
         Leave(52)
         f.StandBTN.PerformClick()
@@ -124,6 +124,14 @@ Public Class Form13Tests
         Assert.Equal("110", f.totallbl.Text)
         Assert.True(f.NewRoundbtn.Enabled AndAlso f.SubmitScore.Enabled)
         Assert.False(f.Hit.Enabled OrElse f.StandBTN.Enabled OrElse f.DoubleBTN.Enabled)
+    End Sub
+
+    <Fact> Public Sub StandDealerDrawsUntil17()
+        Deal({10, 7}, {10, 2})
+        Leave(49, 50, 51, 52)
+        f.StandBTN.PerformClick()
+        Assert.True({f.Dealer3, f.Dealer4, f.Dealer5}.All(Function(p) p.Image IsNot Nothing))
+        Assert.Equal("You lost the round!", f.Msglbl.Text)
     End Sub
 
     <Theory>
@@ -197,6 +205,14 @@ Public Class Form13Tests
         SetHand("myHand", 11, 10, 5)
         f.calctotals()
         Assert.Equal("16", f.Label6.Text)
+    End Sub
+
+    <Fact> Public Sub EachHandLowersItsOwnAcesOneAtATime()
+        SetHand("myHand", 11, 7)
+        SetHand("dealerHand", 11, 11)
+        f.calctotals()
+        Assert.Equal("18", f.Label6.Text)
+        Assert.Equal(12, Field("dealerHandTotal").GetValue(f))
     End Sub
 
     <Fact> Public Sub GetcardNeverDealsADealtCard()

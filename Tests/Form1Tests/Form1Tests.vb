@@ -238,6 +238,28 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub AceRule_DealerAceAlsoDropsToOne()
+        Play(Sub()
+                 Dim down = False
+                 For i = 1 To 1000
+                     f.btnHit.PerformClick()
+                     Dim n = f.lstDraw.Items.Count, sum = 0, soft = False
+                     f.btnStand.PerformClick()
+                     For Each item In f.lstDraw.Items.Cast(Of String)().Skip(n).Where(Function(s) s.StartsWith("Dealer Draws "))
+                         Dim c = Array.IndexOf(Names, item.Split(" "c).Last()) + 1
+                         soft = soft Or (c = 1 AndAlso sum < 11)
+                         sum += If(c = 1, If(sum < 11, 11, 1), Math.Min(c, 10))
+                         If sum > 21 AndAlso soft Then sum -= 10 : soft = False : down = True
+                     Next
+                     Assert.Equal(sum, Val(f.txtDealer.Text))
+                     f.btnClear.PerformClick()
+                     If down Then Exit For
+                 Next
+                 Assert.True(down)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MatchEnd_WinningTheLimitHandWinsTheMatch()
         Play(Sub()
                  f.mnuMatch5.PerformClick()

@@ -153,6 +153,13 @@ Public Class FrmGameTests
         Assert.Equal(chipsAfter, chips)
     End Sub
 
+    <Fact> Public Sub PlaysTwoCardsOver21EndTheHand()
+        PlayAndBet50(12, 13)
+        Assert.Equal("Bust -50", said)
+        Assert.Equal(1950, chips)
+        Assert.True(InFront(game.picHide3, game.btnStand) AndAlso InFront(game.btnRestart, game.picHide1))
+    End Sub
+
     <Fact> Public Sub RestartWithNoChipsLeftShowsOutOfChips()
         PlayAndBet50(2, 3)
         chips = 0

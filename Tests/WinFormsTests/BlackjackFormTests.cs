@@ -115,9 +115,9 @@ public class BlackjackFormTests : IDisposable {
 			Assert.Equal("Max Bet $100          Min Bet $25", Get<Label>(bet, "lblUserInfo").Text);
 			var text = Get<TextBox>(bet, "txtBet");
 			Assert.Equal("25", text.Text);
-			foreach (var c in new[] { "24", "101", "25", "100", "0", "" }) {
+			foreach (var c in new[] { "24", "101", "25", "100", "0", "", "2a" }) {
 				text.Text = c;
-				Assert.True(Get<Button>(bet, "btnPlace").Enabled == (c != "24" && c != "101"), c);
+				Assert.True(Get<Button>(bet, "btnPlace").Enabled == (c != "24" && c != "101" && c != "2a"), c);
 			}
 			foreach (var key in new[] { 'a', '-', '7', '\b' }) {
 				var e = new KeyPressEventArgs(key);
@@ -165,6 +165,18 @@ public class BlackjackFormTests : IDisposable {
 		Assert.Equal(350 + 50 * Payout(seen[1]), BlackjackForm.UserBudget);
 		Assert.Equal(25, BlackjackForm.UserBet);
 		Assert.Equal(-1, UserCard[0]);
+	}
+
+	[Fact]
+	public void DoubleDownBustThenYesWithAutoDealLeavesTheNewHandInPlay() {
+		BlackjackForm.AutoDeal = true;
+		Start();
+		// The aces are in the dealer's hand, so the double-down card busts 20.
+		Rig(new[] { 36, 40 }, 20, new[] { 0, 1, 2, 3 }, 18);
+		Do(() => Deck(MouseButtons.Right), Press(DialogResult.Yes));
+		Assert.Equal(new[] { "Bet", "Bust" }, seen);
+		Assert.Equal(300, BlackjackForm.UserBudget);
+		Assert.True(UserCard[1] >= 0 && UserCard[2] == -1 && !Get<bool>(form, "Stand"));
 	}
 
 	[Fact]

@@ -38,16 +38,23 @@ namespace XnaTests
             Card c = d.pick(true);
             Assert.True(c.counted && d.used[c.index]);
             Assert.Equal(1, d.count[Math.Min(c.value, 10) - 1]);
-            Assert.False(d.pick(false).counted);
+            Card hole = d.pick(false);
+            Assert.False(hole.counted);
             Assert.Equal(1, d.count.Sum());
             Assert.Null(d.pull(c.index));                      // already out
             Assert.True(d.replace(c));
             Assert.False(d.replace(c));
             Assert.Equal(0, d.count.Sum());
+            Assert.True(d.replace(hole));                      // never counted: the count stays
+            Assert.Equal(0, d.count.Sum());
             Assert.Equal(c, d.pull(c.index));
             while (!d.empty) Assert.NotNull(d.pick(true));
             Assert.Equal(52, d.num);
             Assert.Null(d.pick(true));
+            var e = new Deck(new Random(3));
+            for (int i = 0; i < 52; i++) e.pull(i);
+            Assert.True(e.empty);                              // so pick does not search forever
+            Assert.Null(e.pick(true));
         }
 
         [Fact]
@@ -59,6 +66,7 @@ namespace XnaTests
             Assert.False(d.holeCardActive);
             Assert.Equal(0, d.count.Sum());
             d.pick(true);
+            Assert.Equal(d.count, new MultiDeck(d).count);     // the hole card stays uncounted
             d.CountCard(hole);
             var copy = new MultiDeck(d);
             Assert.Equal(d.count, copy.count);

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Reflection;
+using System.Runtime.InteropServices;
 using BlackJack;
 using Microsoft.Xna.Framework;
 using Microsoft.Xna.Framework.Input;
@@ -23,7 +24,11 @@ namespace XnaTests
         /// <summary>One window for all tests; each test starts the table afresh through Initialize.</summary>
         public static readonly TestTable Shared = new TestTable();
 
-        TestTable() { RunOneFrame(); }
+        TestTable()
+        {
+            pad = SDL_JoystickOpen(SDL_JoystickAttachVirtual(1, 6, 15, 0));
+            RunOneFrame();
+        }
 
         public void Restart() => Initialize();
 
@@ -47,6 +52,24 @@ namespace XnaTests
             setKeys.Invoke(null, new object[] { new List<Keys> { k } });
             Frame();
             setKeys.Invoke(null, new object[] { new List<Keys>() });
+            Frame();
+        }
+
+        [DllImport("libSDL2-2.0.so.0")] static extern int SDL_JoystickAttachVirtual(int type, int axes, int buttons, int hats);
+        [DllImport("libSDL2-2.0.so.0")] static extern IntPtr SDL_JoystickOpen(int index);
+        [DllImport("libSDL2-2.0.so.0")] static extern int SDL_JoystickSetVirtualButton(IntPtr pad, int button, byte down);
+        [DllImport("libSDL2-2.0.so.0")] static extern void SDL_JoystickUpdate();
+        readonly IntPtr pad;
+
+        /// <summary>Presses button 0 (A) or 1 (B) of an SDL virtual game controller, which the
+        /// first RunOneFrame made known to MonoGame.</summary>
+        public void PadPress(int button)
+        {
+            SDL_JoystickSetVirtualButton(pad, button, 1);
+            SDL_JoystickUpdate();
+            Frame();
+            SDL_JoystickSetVirtualButton(pad, button, 0);
+            SDL_JoystickUpdate();
             Frame();
         }
 
@@ -127,6 +150,35 @@ namespace XnaTests
         }
 
         [Fact]
+        public void PadButtonsWaitForTheDeal()
+        {
+            t.Until(() => t.House.cards.Count == 1);
+            t.PadPress(0);
+            t.PadPress(1);
+            Assert.Empty(t.Player.cards);
+            Assert.Equal("playerTurn", t.Turn);
+            t.Deal();
+            TestTable.Give(t.Player, 2, 3);
+            t.PadPress(0);                                     // A hits, B stands
+            Assert.Equal(3, t.Player.cards.Count);
+            t.PadPress(1);
+            Assert.Equal("houseTurn", t.Turn);
+        }
+
+        [Fact]
+        public void StandingEndsInputForTheHouseTurn()
+        {
+            t.Deal();
+            TestTable.Give(t.Player, 10, 8);
+            TestTable.Give(t.House, 10, 6);
+            t.Press(Keys.S);
+            t.Press(Keys.D);
+            t.Press(Keys.P);
+            Assert.Equal(50, t.Money.wager);
+            Assert.Empty(t.Split.cards);
+        }
+
+        [Fact]
         public void DoubleDoublesTheWagerForOneCard()
         {
             t.Deal();
@@ -152,6 +204,10 @@ namespace XnaTests
             Assert.Equal(8, t.Split.score);
             t.Press(Keys.H);
             Assert.Equal(2, t.Player.cards.Count);
+            t.Press(Keys.P);                                   // no second split
+            t.Press(Keys.D);                                   // nor a double after one
+            Assert.Single(t.Split.cards);
+            Assert.Equal(50, t.Money.wager);
             t.Press(Keys.S);
             t.Press(Keys.H);
             Assert.Equal(2, t.Split.cards.Count);

@@ -122,8 +122,9 @@ namespace Blackjack
 		{
 			if (txtBet.Text == "")
 				BetAmount = 0;
-			else
-				BetAmount = Convert.ToInt32(txtBet.Text);
+			// Pasted text that is no number gets past the key filter; it disables Place.
+			else if (!int.TryParse(txtBet.Text, out BetAmount))
+				BetAmount = -1;
 			// Zero is always accepted, whatever the minimum or budget.
 			if ((BetAmount >= BlackjackForm.MinimumBet && BetAmount <= BlackjackForm.UserBudget) || BetAmount == 0)
 				btnPlace.Enabled = true;

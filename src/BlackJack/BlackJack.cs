@@ -325,16 +325,16 @@ namespace BlackJack
                 //Buttons on the X-Box controller.
                 if (gameState.Buttons.A == ButtonState.Pressed)
                 {
-                    if (prevGameState.Buttons.A == ButtonState.Released)
+                    if (prevGameState.Buttons.A == ButtonState.Released && inputActive == true)
                     {
                         playerPlays();
                     }
                 }
                 if (gameState.Buttons.B == ButtonState.Pressed)
                 {
-                    if (prevGameState.Buttons.B == ButtonState.Released)
+                    if (prevGameState.Buttons.B == ButtonState.Released && inputActive == true)
                     {
-                        wTurn = Turn.houseTurn;
+                        stand();
                     }
                 }
 
@@ -589,6 +589,7 @@ namespace BlackJack
             else
             {
                 wTurn = Turn.houseTurn; //go to the house
+                inputActive = false;
             }
         }
 
@@ -596,11 +597,10 @@ namespace BlackJack
         {
             // Doubling needs exactly two cards; the wager is raised, one card is dealt, and play
             // goes to the house whatever the total.
-            if (player.cards.Count == 2)
+            if (player.cards.Count == 2 && split.cards.Count == 0)
             {
                 money.doubleDown();
                 playerPlays();
-                // This also overrides a move to the split turn that playerPlays may have made.
                 wTurn = Turn.houseTurn;
             }
         }
@@ -609,7 +609,7 @@ namespace BlackJack
         {
             // Any two cards can be split; no pair check is made. The second card moves to the
             // split hand, leaving one card in each.
-            if (player.cards.Count == 2)
+            if (player.cards.Count == 2 && split.cards.Count == 0)
             {
                 split.Add(player.cards[1]);
                 player.cards.RemoveAt(1);

@@ -213,8 +213,9 @@ namespace Blackjack {
 							HitUser();
 							// HitUser resets DialogResult to None unless a bust already settled
 							// the hand through UserStand. This check stops the hand from being
-							// stood and settled twice.
-							if (DialogResult == DialogResult.None) {
+							// stood and settled twice, also when a Yes with auto-deal on has dealt
+							// a new two-card hand (whose HitUser resets DialogResult again).
+							if (DialogResult == DialogResult.None && UserCard[2] >= 0) {
 								UserStand();
 							}
 							UserBet >>= 1;
@@ -302,7 +303,6 @@ namespace Blackjack {
 			Cardsdll GameCardsdll = new Cardsdll();
 			IntPtr hDC;
 			hDC = e.Graphics.GetHdc();
-			e.Graphics.ReleaseHdc(hDC);
 			if (!Stand) {
 				int Row = Height / 2 - 97;
 				if (UserCard[0] == -1) {
@@ -354,6 +354,7 @@ namespace Blackjack {
 					}
 				}
 			}
+			e.Graphics.ReleaseHdc(hDC);
 		}
 
 		private void BlackjackFormResize(object sender, EventArgs e) {

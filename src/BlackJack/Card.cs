@@ -73,7 +73,7 @@ namespace BlackJack
                     rank = "10";
                     break;
                 case (11):
-                    rank = " J";
+                    rank = "J";
                     break;
                 case (12):
                     rank = "Q";

@@ -8,7 +8,7 @@ namespace BlackJack
     /// </summary>
     class Deck
     {
-        private Card[] cards;
+        public Card[] cards;
         public bool[] used;
         public int[] count;
 
@@ -61,6 +61,7 @@ namespace BlackJack
 
             used[v] = true;
             num++;
+            if (num == 52) { empty = true; }
             c = cards[v];
 
             CountCard(c);
@@ -79,20 +80,21 @@ namespace BlackJack
             if(used[index])
             {
                 used[index] = false;
-                c.counted = false;
 
                 int v = c.value;
 
-                if (v < 10)
+                if (c.counted && v < 10)
                 {
                     count[v - 1]--;
                 }
-                else
+                else if (c.counted)
                 {
                     count[9]--;
                 }
+                c.counted = false;
 
                 num--;
+                empty = false;
                 replaced = true;
             }
             return replaced;

@@ -90,7 +90,6 @@ namespace Blackjack
 			Cardsdll CardDrawer = new Cardsdll();
 			IntPtr hdc;
 			hdc = e.Graphics.GetHdc();
-			e.Graphics.ReleaseHdc(hdc);
 			
 			// These positions must stay in step with the bounds in DeckFormMouseUp.
 			CardDrawer.DrawCardBack(hdc, 5, 8, 54);
@@ -105,6 +104,7 @@ namespace Blackjack
 			CardDrawer.DrawCardBack(hdc, 221, 105, 63);
 			CardDrawer.DrawCardBack(hdc, 293, 105, 64);
 			CardDrawer.DrawCardBack(hdc, 365, 105, 65);
+			e.Graphics.ReleaseHdc(hdc);
 		}
 #endregion
 	}

@@ -144,6 +144,10 @@ Public Class Form1
         cmdStand.Enabled = False
         lblComputerCard2.Text = computerHiddenCard
         lblComputerTotal.Text = computerTotal
+        ' Each pause blocks the window, so the changed labels are painted before it.
+        lblComputerCard2.Refresh()
+        lblComputerTotal.Refresh()
+        Me.Refresh()
         System.Threading.Thread.Sleep(500)
         ' Aces still counted as 11 are included, so the computer stops on a soft 17.
         Do Until computerTotal >= 17
@@ -167,6 +171,10 @@ Public Class Form1
                 End If
             Loop
             lblComputerTotal.Text = computerTotal
+            lblComputerCard1.Refresh()
+            lblComputerCard2.Refresh()
+            lblComputerTotal.Refresh()
+            Me.Refresh()
             System.Threading.Thread.Sleep(500)
         Loop
         ' The player always has 21 or less here, because busting disables Stand.

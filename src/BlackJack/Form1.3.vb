@@ -226,8 +226,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Sums slots 1 to 5 for both hands. If either sum is over 21, both are recounted with every 11
-    ''' as 1. For example, 11 + 10 + 5 = 26 becomes 16.
+    ''' Sums slots 1 to 5 for both hands. A hand over 21 counts its 11s as 1, one at a time, until
+    ''' it is 21 or less. For example, 11 + 10 + 5 = 26 becomes 16, and 11 + 11 = 22 becomes 12.
     ''' </summary>
     Public Sub calctotals()
         dealerHandTotal = 0
@@ -237,18 +237,12 @@ Public Class Form1
             myTotal += myHand(Index)
         Next
         If dealerHandTotal > 21 Or myTotal > 21 Then
-            dealerHandTotal = 0
-            myTotal = 0
             For Index = 1 To 5
-                If dealerHand(Index) = 11 Then
-                    dealerHandTotal += 1
-                Else
-                    dealerHandTotal += dealerHand(Index)
+                If dealerHand(Index) = 11 And dealerHandTotal > 21 Then
+                    dealerHandTotal -= 10
                 End If
-                If myHand(Index) = 11 Then
-                    myTotal += 1
-                Else
-                    myTotal += myHand(Index)
+                If myHand(Index) = 11 And myTotal > 21 Then
+                    myTotal -= 10
                 End If
             Next
         End If
@@ -350,10 +344,10 @@ Public Class Form1
         Dealer1.Image = cardDeck(dealCardOne).pic
         calctotals()
         'dealer's turn
-        If dealerHandTotal < 17 Then
-            ' The dealer draws at most one card, and only when the total is below 17.
+        ' The dealer draws while the total is below 17 and a slot from 3 to 5 is free.
+        While dealerHandTotal < 17 And dealerHand(5) = 0
             DealerHit()
-        End If
+        End While
         If myTotal > 21 Then
             youLost()
         ElseIf dealerHandTotal > 21 Then

@@ -290,6 +290,10 @@ namespace BlackJack
         /// </summary>
         public override void UnloadContent()
         {
+            content.Unload();
+            soundBank.Dispose();
+            waveBank.Dispose();
+            audioEngine.Dispose();
         }
 
         public void handleA()
@@ -453,9 +457,9 @@ namespace BlackJack
                 {
                     money.increaseWager();
                 }
-                // Whenever input is active, C swaps the house's face-up card for deck.pull(0, 0)
-                // and scores the hand again.
-                if (keyostate.IsKeyDown(Keys.C) && prevKeyState.IsKeyUp(Keys.C) && inputActive)
+                // Whenever input is active and that card is still in the shoe, C swaps the house's
+                // face-up card for deck.pull(0, 0) and scores the hand again.
+                if (keyostate.IsKeyDown(Keys.C) && prevKeyState.IsKeyUp(Keys.C) && inputActive && !deck.decks[0].used[0])
                 {
                     house.cards.RemoveAt(1);
                     house.cards.Add(deck.pull(0, 0));
@@ -933,7 +937,7 @@ namespace BlackJack
              // Insurance is offered only when the house's face-up card, cards[1], is an ace, and
              // only on an unsplit two-card hand. DrawOptions uses the same test so the menu always
              // matches what will be accepted.
-             if (split.cards.Count == 0 && player.cards.Count == 2 && house.cards[1].value == 1 && !money.insured)
+             if (split.cards.Count == 0 && player.cards.Count == 2 && house.cards[1].value == 1 && !money.insured && wTurn == Turn.playerTurn)
              {
                 money.insure();
                 bannerO.activate("Insured");
@@ -951,7 +955,7 @@ namespace BlackJack
         /// </summary>
         protected void splitHands()
         {
-            if (player.cards.Count == 2 && wTurn == Turn.playerTurn)
+            if (player.cards.Count == 2 && split.cards.Count == 0 && wTurn == Turn.playerTurn)
             {
                 house.CalcScore();
                 if (house.blackJack)
@@ -1442,7 +1446,7 @@ namespace BlackJack
                         p.X = r.X + 120;
                         sb.DrawString(messageF, "- Double Down", p, Color.DarkBlue);
                     }
-                    if (split.cards.Count == 0 && player.cards.Count == 2 && house.cards[1].value == 1 && !money.insured)
+                    if (split.cards.Count == 0 && player.cards.Count == 2 && house.cards[1].value == 1 && !money.insured && wTurn == Turn.playerTurn)
                     {
                         r3.X = r.X + 45;
                         r3.Y = r3.Y + 55;

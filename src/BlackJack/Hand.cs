@@ -48,11 +48,12 @@ namespace BlackJack
         //this addition is temporary and useful for determining strategy
         public int tempAdd(int v)
         {
+            bool b = bust;
             tempV = v;
             int s = CalcScore();
             // Only bust is undone after the trial card. The score field still holds the total that
             // included it.
-            bust = false;
+            bust = b;
             tempV = 0;
             return s;
         }
@@ -96,7 +97,7 @@ namespace BlackJack
             // Blackjack only counts on exactly two cards, and never when disableBlackJack is set.
             if (score == 21 && cards.Count == 2 && !disableBlackJack)
                 blackJack = true;
-            // bust is only ever set here. reset() or tempAdd clears it.
+            // bust is only ever set here. reset() clears it and tempAdd puts it back as it was.
             if (score > 21)
                 bust = true;
 

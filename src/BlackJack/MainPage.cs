@@ -31,6 +31,8 @@ namespace BlackJack
         bool b_dealTurn = false, uWin = false, b_dealEnd = true;
         SoundEffect cardSound = null, shuffleSound = null;
         bool b_next = false, b_end = false, paused = false, soundOn = true;
+        // An ace in the hand still counted as 11.
+        bool b_userSoft = false, b_dealSoft = false;
         int trialGame = 0;
         Microsoft.Phone.Marketplace.LicenseInformation license = null;
         // Constructor
@@ -50,12 +52,14 @@ namespace BlackJack
             //sounds
             Stream soundStream = TitleContainer.OpenStream("sound/deal.wav");
             cardSound = SoundEffect.FromStream(soundStream);
+            soundStream.Dispose();
             // XNA sound in a Silverlight app needs the framework dispatcher pumped before
             // playback.
             FrameworkDispatcher.Update();
 
             soundStream = TitleContainer.OpenStream("sound/shuffle.wav");
             shuffleSound = SoundEffect.FromStream(soundStream);
+            soundStream.Dispose();
             FrameworkDispatcher.Update();
         }
         private void InitialiseLists()
@@ -219,7 +223,12 @@ namespace BlackJack
             {
                 ShuffleCards();
                 draw.IsEnabled = false;
+                // After Pass, dealTurn is queued again behind AfterShown, so the deck is rebuilt
+                // before the dealer draws again.
+                showAnim.Completed -= new EventHandler(dealTurn);
                 showAnim.Completed += new EventHandler(AfterShown);
+                if (b_dealTurn)
+                    showAnim.Completed += new EventHandler(dealTurn);
                 dealTotalWeight.Text = dealWeight.ToString();
             }
             storyboard.Begin();            
@@ -228,9 +237,18 @@ namespace BlackJack
 
             dealWeight+= c.Weight;
             // An ace gets an extra 10 only while that keeps the total under 22. For example, 7
-            // then an ace gives 8, plus 10 for 18. At 15, an ace stays at 16.
+            // then an ace gives 8, plus 10 for 18. At 15, an ace stays at 16. An ace counted as
+            // 11 drops back to 1 when a later card would bust the hand.
             if (c.Figure == EValue.As && (dealWeight + 10) < 22)
+            {
                 dealWeight += 10;
+                b_dealSoft = true;
+            }
+            else if (dealWeight > 21 && b_dealSoft)
+            {
+                dealWeight -= 10;
+                b_dealSoft = false;
+            }
             dealTotalWeight.Text = dealWeight.ToString();
             //проверка на перебор при добавлении карты
             //раскраска крассивая
@@ -250,16 +268,20 @@ namespace BlackJack
             else
             {
                 // A dealer bust marks the player as winner, and the result banner waits until this
-                // card's animation ends.
+                // card's animation ends. After Pass, dealTurn already settles the round then.
                 dealTotalWeight.Foreground = new SolidColorBrush(Colors.Red);
                 uWin = true;
-                showAnim.Completed += new EventHandler(showResult);
+                if (!b_dealTurn)
+                    showAnim.Completed += new EventHandler(showResult);
             }
             #endregion
-            // An ace as the hole card is counted as 10 here. Its own Weight is added when it is
-            // revealed at Pass.
-            if (dealCard.Figure == EValue.As)
+            // An ace as the hole card is counted as 10 here, once, with the opening face-up card.
+            // Its own Weight is added when it is revealed at Pass.
+            if (dealCard.Figure == EValue.As && dealerCards.Children.Count == 2)
+            {
                 dealWeight += 10;
+                b_dealSoft = true;
+            }
             // The hole card is still face down, so its weight is added for the check. Both 21 and
             // 22 count as a dealer blackjack, but only on the opening two cards.
             if (dealWeight + dealCard.Weight == 21 || dealWeight + dealCard.Weight == 22)
@@ -274,7 +296,6 @@ namespace BlackJack
                     pass.IsEnabled = false;
                     draw.IsEnabled = false;                    
                     dealTotalWeight.Text = "21";
-                    showAnim.Completed += new EventHandler(showResult);
                 }
             }
         }
@@ -309,7 +330,15 @@ namespace BlackJack
             userWeight+=c.Weight;
             // Same ace rule as for the dealer. At 9, an ace gives 10, then 20.
             if (c.Figure == EValue.As && (userWeight + 10) < 22)
+            {
                 userWeight += 10;
+                b_userSoft = true;
+            }
+            else if (userWeight > 21 && b_userSoft)
+            {
+                userWeight -= 10;
+                b_userSoft = false;
+            }
             userTotalWeight.Text = userWeight.ToString();
             //проверка не больше 21
             //раскраска крассивая
@@ -345,6 +374,8 @@ namespace BlackJack
                     pass.IsEnabled = false;
                     draw.IsEnabled = false;
                     showAnim.Completed += new EventHandler(showResult);
+                    // The round ends here, so no dealer card follows.
+                    b_dealEnd = false;
                 }
             }
             // b_dealEnd stays true through the opening deal, so each early user card chains into
@@ -437,10 +468,10 @@ namespace BlackJack
                 dealTotalWeight.Foreground = new SolidColorBrush(Colors.Red);
             }
             #endregion
-            button1_Click(sender, null);            
-            // Queued after the first dealer draw, so each completed dealer animation triggers the
-            // next decision.
+            // Queued before the first dealer decision, so each completed dealer animation triggers
+            // the next one, and a Result right away takes it off again.
             showAnim.Completed += new EventHandler(dealTurn);
+            button1_Click(sender, null);            
             draw.IsEnabled = false;
             pass.IsEnabled = false;            
             // b_end keeps button1_Click out of the opening-deal branch for the rest of the round.
@@ -504,6 +535,7 @@ namespace BlackJack
         {            
             // A dealX of 0 makes the next dealer draw the hole card.
             userWeight = dealWeight = dealX = userX = 0;
+            b_userSoft = b_dealSoft = false;
             userTotalWeight.Text = userWeight.ToString();
             dealTotalWeight.Text = dealWeight.ToString();
             b_end = false;

@@ -110,7 +110,7 @@ namespace BlackJack
                     if (d.decks[i].used[j])
                     {
                         Card tempC = this.pull(i,j);
-                        if(tempC.counted)
+                        if(d.decks[i].cards[j].counted)
                         {
                             this.CountCard(tempC);
                         }

@@ -317,6 +317,8 @@ Public Class form1
     ''' each decided in separate blocks that must keep the same conditions.
     ''' </summary>
     Sub btnStand_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStand.Click
+        ' Set to 1 while the dealer's hand holds an ace counted as 11, like intace for the player.
+        Dim intDealerAce As Integer
         ' Do...Loop While runs at least once, so the dealer always draws. It stops at 17 or more.
         Do
 
@@ -326,10 +328,11 @@ Public Class form1
             End If
             Select Case intDealer
                 Case "1"
-                    ' The dealer's ace uses the same 11-if-under-11 rule as the player's. There is
-                    ' no later downgrade for the dealer.
+                    ' The dealer's ace uses the same 11-if-under-11 rule as the player's, and the
+                    ' same later downgrade below.
                     If intDealerSum < 11 Then
                         intDealerSum = intDealerSum + 11
+                        intDealerAce = 1
                     Else
                         intDealerSum = intDealerSum + 1
                     End If
@@ -390,6 +393,10 @@ Public Class form1
                     lstDraw.Items.Add("Dealer Draws A King")
 
             End Select
+            If intDealerSum > 21 And intDealerAce = 1 Then
+                intDealerSum = intDealerSum - 10
+                intDealerAce = 0
+            End If
             txtDealer.Text = intDealerSum
         Loop While intDealerSum < 17
         '----------GAME LOGIC
@@ -611,6 +618,8 @@ Public Class form1
     ''' menus. Session totals such as PubGames and awards are kept.
     ''' </summary>
     Public Sub MnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuFileNew.Click
+        ' A hand that ended the match disabled Again, so it is counted here.
+        If btnNew.Visible Then btnClear_Click(sender, e)
         intace = 0
         lblLoser.Hide()
         lblBankrupt.Hide()
@@ -824,6 +833,7 @@ Public Class form1
     ''' runs out.
     ''' </summary>
     Public Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
+        btnClear_Click(sender, e)
         intace = 0
         lblLoser.Hide()
         lblBankrupt.Hide()

@@ -145,6 +145,12 @@ Public Class frmGame
             btnRestart.BringToFront()
             chips = chips + bet
             lblChips.Text = "Chips: " & chips
+        ElseIf total > 21 Then
+            MessageBox.Show("Bust -" & bet)
+            picHide3.BringToFront()
+            btnRestart.BringToFront()
+            chips = chips - bet
+            lblChips.Text = "Chips: " & chips
         End If
     End Sub
 

@@ -18,10 +18,10 @@ namespace PlayingCards
 		private static extern bool cdtAnimate(IntPtr hdc, int cardBack, int x, int y, int frame);
 		
 		[DllImport("cards.dll", EntryPoint = "cdtDraw")]
-		private static extern bool cdtDraw(IntPtr hdc, int x, int y, int card, int mode, long color);
+		private static extern bool cdtDraw(IntPtr hdc, int x, int y, int card, int mode, int color);
 		
 		[DllImport("cards.dll", EntryPoint = "cdtDrawExt")]
-		private static extern bool cdtDrawExt(IntPtr hdc, int x, int y, int dx, int dy, int card, int mode, long color);
+		private static extern bool cdtDrawExt(IntPtr hdc, int x, int y, int dx, int dy, int card, int mode, int color);
 		
 		[DllImport("cards.dll", EntryPoint = "cdtTerm")]
 		private static extern void cdtTerm();
@@ -47,7 +47,7 @@ namespace PlayingCards
 			return cdtAnimate(hdc, card, x, y, frame);
 		}
 		
-		public bool DrawCard(IntPtr hdc, int x, int y, int card, int mode, long color)
+		public bool DrawCard(IntPtr hdc, int x, int y, int card, int mode, int color)
 		{
 			return cdtDraw(hdc, x, y, card, mode, color);
 		}
@@ -58,13 +58,13 @@ namespace PlayingCards
 			return cdtDraw(hdc, x, y, cardBack, 1, 0);
 		}
 		
-		public bool DrawEmptyCard(IntPtr hdc, int x, int y, long color)
+		public bool DrawEmptyCard(IntPtr hdc, int x, int y, int color)
 		{
 			// Card number and mode are fixed here; only position and color vary.
 			return cdtDraw(hdc, x, y, 1, 3, color);
 		}
 		
-		public bool DrawExtrudedCard(IntPtr hdc, int x, int y, int dx, int dy, int card, int mode, long color)
+		public bool DrawExtrudedCard(IntPtr hdc, int x, int y, int dx, int dy, int card, int mode, int color)
 		{
 			return cdtDrawExt(hdc, x, y, dx, dy, card, mode, color);
 		}

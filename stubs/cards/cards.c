@@ -5,7 +5,9 @@
  * DllImport("cards.dll").
  *
  * Under Mono, Graphics.GetHdc() hands out libgdiplus's GpGraphics pointer, so the cards are drawn
- * through libgdiplus's flat API. Card numbers 0-51 go in groups of four per rank, aces first
+ * through libgdiplus's flat API. libgdiplus refuses to draw while the caller holds that HDC (from
+ * GetHdc to ReleaseHdc), so cdtDraw hands a held one back for its drawing and takes it again after.
+ * Card numbers 0-51 go in groups of four per rank, aces first
  * (0-3 aces, 4-7 twos, ... 48-51 kings); mode 0 draws a face with its rank and suit written,
  * mode 1 a plain back that shows its back number (54-65). */
 #include <stdint.h>
@@ -25,6 +27,8 @@ int GdipDrawString(void *g, const uint16_t *text, int length, const void *font,
 int GdipDeleteBrush(void *brush);
 int GdipDeletePen(void *pen);
 int GdipDeleteFont(void *font);
+int GdipReleaseDC(void *g, void *hdc);
+int GdipGetDC(void *g, void **hdc);
 
 int cdtInit(int *width, int *height)
 {
@@ -46,7 +50,7 @@ static void write_text(void *g, const uint16_t *text, int length, float size, fl
 	GdipDeleteFont(font);
 }
 
-int cdtDraw(void *hdc, int x, int y, int card, int mode, int64_t color)
+int cdtDraw(void *hdc, int x, int y, int card, int mode, uint32_t color)
 {
 	static const char *ranks[] = { "A", "2", "3", "4", "5", "6", "7", "8", "9", "10", "J", "Q", "K" };
 	/* clubs, diamonds, hearts, spades */
@@ -57,10 +61,12 @@ int cdtDraw(void *hdc, int x, int y, int card, int mode, int64_t color)
 	uint16_t text[8];
 	int n = 0;
 	void *brush, *pen;
+	int held;
 	(void)color;
 	/* Only faces (mode 0, cards 0-51) and backs (mode 1, backs 54-65) are drawn. */
 	if (mode == 0 ? card < 0 || card > 51 : mode != 1 || card < 54 || card > 65)
 		return 0;
+	held = GdipReleaseDC(hdc, hdc) == 0;
 	GdipCreateSolidFill(mode == 0 ? 0xFFFFFFFF : backs[card - 54], &brush);
 	GdipFillRectangleI(hdc, brush, x, y, CARD_W, CARD_H);
 	GdipDeleteBrush(brush);
@@ -84,5 +90,7 @@ int cdtDraw(void *hdc, int x, int y, int card, int mode, int64_t color)
 		write_text(hdc, text + n, 1, 30, x + 22, y + 30, ink);
 	}
 	GdipDeletePen(pen);
+	if (held)
+		GdipGetDC(hdc, &hdc);
 	return 1;
 }
