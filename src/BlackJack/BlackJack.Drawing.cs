@@ -21,8 +21,8 @@ namespace BlackJack
         {
             // Cards are drawn as 175 by 175 squares; the texture is stretched to fit.
             float w = 175;
-            Rectangle sourceRect = new Rectangle((int)(pos.X), (int)(pos.Y), (int)w, (int)w);
-            spriteBatch.Draw(cardBackT, sourceRect, Color.BlanchedAlmond);
+            Rectangle cardRect = new Rectangle((int)(pos.X), (int)(pos.Y), (int)w, (int)w);
+            spriteBatch.Draw(cardBackT, cardRect, Color.BlanchedAlmond);
         }
 
         /// <summary>
@@ -35,7 +35,7 @@ namespace BlackJack
             float w = 175;
 
             Texture2D suit = heartT;
-            Rectangle sourceRect = new Rectangle((int)(pos.X), (int)(pos.Y), (int)w, (int)w); //card in foreground
+            Rectangle cardRect = new Rectangle((int)(pos.X), (int)(pos.Y), (int)w, (int)w); //card in foreground
             // The shadow is 2 pixels larger on every side than the card and is drawn first, so it
             // shows as a border.
             Rectangle shadowRect = new Rectangle((int)(pos.X - 2), (int)(pos.Y - 2), (int)w + 4, (int)w + 4); //shadow in background
@@ -62,11 +62,11 @@ namespace BlackJack
                     break;
             }
             Vector2 rankP = new Vector2(0, 0);
-            Color rankC = Color.Black;
+            Color shadowC = Color.Black;
             // The shadow is black with alpha 200, so the felt shows a little through it.
-            rankC.A = 200;
-            spriteBatch.Draw(cardT, shadowRect, rankC);
-            spriteBatch.Draw(cardT, sourceRect, Color.BlanchedAlmond); //draw the card with a color shade
+            shadowC.A = 200;
+            spriteBatch.Draw(cardT, shadowRect, shadowC);
+            spriteBatch.Draw(cardT, cardRect, Color.BlanchedAlmond); //draw the card with a color shade
             spriteBatch.Draw(suit, suitR, Color.White);
             // The top rank always sits at X + 40; only the lower one moves with value, 95 for 10
             // and 105 for 12, because wider rank strings need more room from the right edge.
@@ -82,21 +82,21 @@ namespace BlackJack
             {
                 rankP = new Vector2(pos.X + 40, pos.Y);
             }
-            Vector2 suitP;
+            Vector2 lowRankP;
             if (card.value == 10)
             {
-                suitP = new Vector2(pos.X + 95, pos.Y + 125);
+                lowRankP = new Vector2(pos.X + 95, pos.Y + 125);
             }
             else if (card.value == 12)
             {
-                suitP = new Vector2(pos.X + 105, pos.Y + 125);
+                lowRankP = new Vector2(pos.X + 105, pos.Y + 125);
             }
             else
             {
-                suitP = new Vector2(pos.X + 115, pos.Y + 125);
+                lowRankP = new Vector2(pos.X + 115, pos.Y + 125);
             }
             spriteBatch.DrawString(cardF, card.rank, rankP, suitC);
-            spriteBatch.DrawString(cardF, card.rank, suitP, suitC);
+            spriteBatch.DrawString(cardF, card.rank, lowRankP, suitC);
         }
 
         /// <summary>
