@@ -117,13 +117,11 @@ namespace BlackJack
                 // deck.count holds cards played, so what is left is the full count minus cards
                 // played; one deck with 3 tens played leaves 13.
                 int count = tc - deck.count[i];
-                Vector2 countP1 = countP;
-                Vector2 countP2 = new Vector2(countP1.X, countP1.Y);
-                Vector2 countP3 = new Vector2(countP1.X, countP1.Y + 30);
-                Vector2 countP4 = new Vector2(countP1.X, countP1.Y + 60);
-                spriteBatch.DrawString(dataF, (i + 1).ToString(), countP2, Color.Black); //card value
-                spriteBatch.DrawString(dataF, deck.count[i].ToString(), countP3, Color.Black); //cards played
-                spriteBatch.DrawString(dataF, count.ToString(), countP4, Color.Black); // remaining
+                Vector2 usedP = new Vector2(countP.X, countP.Y + 30);
+                Vector2 leftP = new Vector2(countP.X, countP.Y + 60);
+                spriteBatch.DrawString(dataF, (i + 1).ToString(), countP, Color.Black); //card value
+                spriteBatch.DrawString(dataF, deck.count[i].ToString(), usedP, Color.Black); //cards played
+                spriteBatch.DrawString(dataF, count.ToString(), leftP, Color.Black); // remaining
                 countP.X = countP.X + 51; //move the next column over to the right.
             }
         }
