@@ -129,29 +129,28 @@ namespace BlackJack
         {
             Vector2 probP = new Vector2(920, 110);
             Vector2 probH = new Vector2(0, 30);
-            double[] prob1 = new double[22];
-            // prob1[i] is the chance of ending on total i or higher, summed down from 21; with 0.1
-            // on 21 and 0.2 on 20, prob1[20] is 0.3.
-            prob1[21] = prob.prob[21];
+            double[] probAtLeast = new double[22];
+            // probAtLeast[i] is the chance of ending on total i or higher, summed down from 21;
+            // with 0.1 on 21 and 0.2 on 20, probAtLeast[20] is 0.3.
+            probAtLeast[21] = prob.prob[21];
             double sumP = prob.prob[21];
             for (int i = 20; i > 0; i--)
             {
-                prob1[i] = prob1[i + 1] + prob.prob[i];
+                probAtLeast[i] = probAtLeast[i + 1] + prob.prob[i];
                 sumP = sumP + prob.prob[i];
             }
             for (int i = 17; i < 22; i++)
             {
-                String prob2;
+                String row;
                 double p = prob.prob[i];
-                prob2 = "  " + i + " " + p.ToString("0.0000") + "  " + prob1[i].ToString("0.0000");
-                spriteBatch.DrawString(dataF, prob2, probP, Color.Black); //draw house probabilites: exact equal to a certain value, and equal or greater to a certain value, for 
+                row = "  " + i + " " + p.ToString("0.0000") + "  " + probAtLeast[i].ToString("0.0000");
+                spriteBatch.DrawString(dataF, row, probP, Color.Black); //draw house probabilites: exact equal to a certain value, and equal or greater to a certain value, for 
                 probP = probP + probH;
             }
             // The bust chance is what the totals 1 to 21 do not cover, so it is 1 minus their sum.
             double pb = 1 - sumP; //probability of bust
-            Vector2 probP1 = probP;
-            String prob3 = "Bust "  + pb.ToString("0.0000");
-            spriteBatch.DrawString(dataF, prob3, probP1, Color.Black);
+            String bustRow = "Bust "  + pb.ToString("0.0000");
+            spriteBatch.DrawString(dataF, bustRow, probP, Color.Black);
         }
 
         protected void DrawProbTable()
@@ -253,24 +252,24 @@ namespace BlackJack
                 p[i] = p[i + 1] + playerProb[i];
             }
 
-            Vector2 playerP = new Vector2(920, 350);
-            Vector2 playerH = new Vector2(0, 30);
+            Vector2 probP = new Vector2(920, 350);
+            Vector2 probH = new Vector2(0, 30);
             // Only reachable totals get a row, so each list has as many rows as there are totals
             // with a chance above zero.
             for (int i = 0; i < 22; i++)
             {
                 if (playerProb[i] > 0)
                 {
-                    playerP = playerP + playerH;
+                    probP = probP + probH;
                     play = "  " + i.ToString("00") + " " + playerProb[i].ToString("0.0000") + "  " + p[i].ToString("0.0000");
-                    spriteBatch.DrawString(dataF, play, playerP, Color.Black);
+                    spriteBatch.DrawString(dataF, play, probP, Color.Black);
                 }
             }
             if (playerProb[22] > 0)
             {
-                playerP = playerP + playerH;
+                probP = probP + probH;
                 play = "Bust " + playerProb[22].ToString("0.0000");
-                spriteBatch.DrawString(dataF, play, playerP, Color.Black);
+                spriteBatch.DrawString(dataF, play, probP, Color.Black);
             }
         }
         #endregion
