@@ -55,8 +55,7 @@ namespace BlackJack
             
             if (used[v])
             {
-                c = null;
-                return c;
+                return null;
             }
 
             used[v] = true;

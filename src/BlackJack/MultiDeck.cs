@@ -76,8 +76,7 @@ namespace BlackJack
 
         public Card pull(int d, int c)
         {
-            Card rC = decks[d].pull(c);
-            return rC;
+            return decks[d].pull(c);
         }
 
         /// <summary>
@@ -88,8 +87,7 @@ namespace BlackJack
         {
             for (int i = 0; i < this.num; i++)
             {
-                bool b = decks[i].replace(c);
-                if (b)
+                if (decks[i].replace(c))
                 {
                     return;
                 }
