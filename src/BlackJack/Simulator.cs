@@ -110,7 +110,7 @@ namespace BlackJack
             {
                 // For example, 420 results of 17 out of num = 1000 gives 0.42. With num = 0 every
                 // entry is 0.0/0.0, which is NaN.
-                this.prob[i] = (double)this.counts[i]/(double)this.num;
+                this.prob[i] = (double)this.counts[i]/this.num;
             }
         }
 
