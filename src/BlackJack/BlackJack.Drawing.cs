@@ -190,8 +190,8 @@ namespace BlackJack
             y = y + 30;
             r1 = new Rectangle(x, y, w, h);
             spriteBatch.Draw(blankTableRowT, r1, tableC); // separator for player probabilities
-            // Eleven rows fit the player list, because one card can reach at most ten totals plus
-            // the bust row.
+            // Eleven rows fit the column headings and the player list, because one card's ten
+            // values give at most ten rows of totals and bust.
             for (int i = 0; i < 11; i++) //11 boxes for probabilities for the player
             {
                 y = y + 30;

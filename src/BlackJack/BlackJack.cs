@@ -157,8 +157,8 @@ namespace BlackJack
             playerProb = new double[23];
             messageP = new Vector2(430, 450);
             
-            // Only prob is filled from the files, and the files must sit under Content next to the
-            // executable or File.OpenText throws at startup.
+            // Only prob is filled from the files, and the files must sit under Content in the
+            // working folder or File.OpenText throws at startup.
             loadProbTables();
 
             
