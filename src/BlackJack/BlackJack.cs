@@ -395,8 +395,8 @@ namespace BlackJack
 
             //draw lower left hand text the player's cash balance and the wager
             Vector2 scoreM = new Vector2(50, 580); //overall cash balance
-            String money1 = "Cash: " + money.money.ToString("C0000"); //create a formatted string
-            spriteBatch.DrawString(moneyF, money1, scoreM, textC);
+            String cash = "Cash: " + money.money.ToString("C0000"); //create a formatted string
+            spriteBatch.DrawString(moneyF, cash, scoreM, textC);
 
             Vector2 scoreW = new Vector2(50, 620);  //wager on this hand
             String wager = "Wager: " + money.wager.ToString("C00"); //create a formatted string
