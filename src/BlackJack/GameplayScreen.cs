@@ -64,8 +64,8 @@ namespace BlackJack
 
         KeyboardState keyboardState = Keyboard.GetState();
         KeyboardState prevKeyState = Keyboard.GetState();
-        GamePadState gameState = GamePad.GetState(PlayerIndex.One);
-        GamePadState prevGameState = GamePad.GetState(PlayerIndex.One);
+        GamePadState gamePadState = GamePad.GetState(PlayerIndex.One);
+        GamePadState prevGamePadState = GamePad.GetState(PlayerIndex.One);
 
         Hand player;
         Hand split;
@@ -409,7 +409,7 @@ namespace BlackJack
             // Look up inputs for the active player profile.
             int i = (int)ControllingPlayer.Value;
 
-            KeyboardState keyostate = input.CurrentKeyboardStates[i];
+            KeyboardState keyState = input.CurrentKeyboardStates[i];
             GamePadState gamePadState = input.CurrentGamePadStates[i];
 
             bool gamePadDisconnected = !gamePadState.IsConnected &&
@@ -423,43 +423,43 @@ namespace BlackJack
             {
                 dOptions = false;
 
-                if (keyostate.IsKeyDown(Keys.H) && prevKeyState.IsKeyUp(Keys.H))
+                if (keyState.IsKeyDown(Keys.H) && prevKeyState.IsKeyUp(Keys.H))
                 {
                     handleA();
                 }
-                if (keyostate.IsKeyDown(Keys.D) && prevKeyState.IsKeyUp(Keys.D) && inputActive)
+                if (keyState.IsKeyDown(Keys.D) && prevKeyState.IsKeyUp(Keys.D) && inputActive)
                 {
                     doubleDown();
                 }
-                if (keyostate.IsKeyDown(Keys.S) && prevKeyState.IsKeyUp(Keys.S) && inputActive)
+                if (keyState.IsKeyDown(Keys.S) && prevKeyState.IsKeyUp(Keys.S) && inputActive)
                 {
                     stand();
                 }
-                if (keyostate.IsKeyDown(Keys.P) && prevKeyState.IsKeyUp(Keys.P) && inputActive)
+                if (keyState.IsKeyDown(Keys.P) && prevKeyState.IsKeyUp(Keys.P) && inputActive)
                 {
                     splitHands();
                 }
-                if (keyostate.IsKeyDown(Keys.I) && prevKeyState.IsKeyUp(Keys.I) && inputActive)
+                if (keyState.IsKeyDown(Keys.I) && prevKeyState.IsKeyUp(Keys.I) && inputActive)
                 {
                     insure();
                 }
                 // O and the left trigger are checked without an edge test, so the options panel
                 // stays up only while they are held. dOptions is cleared earlier in each frame.
-                if (keyostate.IsKeyDown(Keys.O) && inputActive)
+                if (keyState.IsKeyDown(Keys.O) && inputActive)
                 {
                     dOptions = true;
                 }
-                if (keyostate.IsKeyDown(Keys.Left) && prevKeyState.IsKeyUp(Keys.Left) && inputActive && winnerPicked)
+                if (keyState.IsKeyDown(Keys.Left) && prevKeyState.IsKeyUp(Keys.Left) && inputActive && winnerPicked)
                 {
                     money.decreaseWager();
                 }
-                if (keyostate.IsKeyDown(Keys.Right) && prevKeyState.IsKeyUp(Keys.Right) && inputActive && winnerPicked)
+                if (keyState.IsKeyDown(Keys.Right) && prevKeyState.IsKeyUp(Keys.Right) && inputActive && winnerPicked)
                 {
                     money.increaseWager();
                 }
                 // Whenever input is active and that card is still in the shoe, C swaps the house's
                 // face-up card for deck.pull(0, 0) and scores the hand again.
-                if (keyostate.IsKeyDown(Keys.C) && prevKeyState.IsKeyUp(Keys.C) && inputActive && !deck.decks[0].used[0])
+                if (keyState.IsKeyDown(Keys.C) && prevKeyState.IsKeyUp(Keys.C) && inputActive && !deck.decks[0].used[0])
                 {
                     house.cards.RemoveAt(1);
                     house.cards.Add(deck.pull(0, 0));
@@ -467,26 +467,26 @@ namespace BlackJack
                 }
 
 
-                if (gamePadState.Buttons.A == ButtonState.Pressed && prevGameState.Buttons.A == ButtonState.Released)
+                if (gamePadState.Buttons.A == ButtonState.Pressed && prevGamePadState.Buttons.A == ButtonState.Released)
                 {
                     handleA();
                 }
 
-                if (gamePadState.Buttons.B == ButtonState.Pressed && prevGameState.Buttons.B == ButtonState.Released && inputActive)
+                if (gamePadState.Buttons.B == ButtonState.Pressed && prevGamePadState.Buttons.B == ButtonState.Released && inputActive)
                 {
                     stand();
                 }
-                if (gamePadState.Buttons.Y == ButtonState.Pressed && prevGameState.Buttons.Y == ButtonState.Released && inputActive)
+                if (gamePadState.Buttons.Y == ButtonState.Pressed && prevGamePadState.Buttons.Y == ButtonState.Released && inputActive)
                 {
                     splitHands();
                 }
-                if (gamePadState.Buttons.X == ButtonState.Pressed && prevGameState.Buttons.X == ButtonState.Released && inputActive)
+                if (gamePadState.Buttons.X == ButtonState.Pressed && prevGamePadState.Buttons.X == ButtonState.Released && inputActive)
                 {
                     doubleDown();
                 }
                 // The trigger is analog, so pushing past 0.25 counts as a single press for
                 // insurance.
-                if (gamePadState.Triggers.Right > .25 && prevGameState.Triggers.Right < .25 && inputActive)
+                if (gamePadState.Triggers.Right > .25 && prevGamePadState.Triggers.Right < .25 && inputActive)
                 {
                     insure();
                 }
@@ -494,19 +494,19 @@ namespace BlackJack
                 {
                     dOptions = true;
                 }
-                if (gamePadState.Buttons.LeftShoulder == ButtonState.Pressed && prevGameState.Buttons.LeftShoulder == ButtonState.Released && inputActive && winnerPicked)
+                if (gamePadState.Buttons.LeftShoulder == ButtonState.Pressed && prevGamePadState.Buttons.LeftShoulder == ButtonState.Released && inputActive && winnerPicked)
                 {
                     money.decreaseWager();
                 }
-                if (gamePadState.Buttons.RightShoulder == ButtonState.Pressed && prevGameState.Buttons.RightShoulder == ButtonState.Released && inputActive && winnerPicked)
+                if (gamePadState.Buttons.RightShoulder == ButtonState.Pressed && prevGamePadState.Buttons.RightShoulder == ButtonState.Released && inputActive && winnerPicked)
                 {
                     money.increaseWager();
                 }
 
                 // The previous states are saved only while not paused, so the pause press is not
                 // seen again as a new edge.
-                prevKeyState = keyostate;
-                prevGameState = gamePadState;
+                prevKeyState = keyState;
+                prevGamePadState = gamePadState;
             }
         }
 
