@@ -173,11 +173,11 @@ namespace BlackJack
             houseP = new Vector2[12];
             splitP = new Vector2[12];
             Vector2 change = new Vector2(120, 0);
-            Vector2 renc = new Vector2(5, 70);
+            Vector2 splitOffset = new Vector2(5, 70);
             houseP[0] = new Vector2(130, 72);
             playerP[0] = new Vector2(130, 265);
             splitP[0] = new Vector2(130, 265);
-            splitP[0] = splitP[0] + renc;
+            splitP[0] = splitP[0] + splitOffset;
             playerProb = new double[23];
             messageP = new Vector2(430, 450);
             // prob must exist before this runs, because the tables are read straight into it.
@@ -191,21 +191,21 @@ namespace BlackJack
             {
                 houseP[i] = houseP[i-1] + change;
                 playerP[i] = playerP[i-1] + change;
-                splitP[i] =  playerP[i] + renc;
+                splitP[i] =  playerP[i] + splitOffset;
             }
             change.X = 40;
             for (int i = 4; i < 7; i++)
             {
                 houseP[i] = houseP[i-1] + change;
                 playerP[i] = playerP[i-1] + change;
-                splitP[i] =  playerP[i] + renc;
+                splitP[i] =  playerP[i] + splitOffset;
             }
             change.X = 10;
             for (int i = 7; i < 12; i++)
             {
                 houseP[i] = houseP[i-1] + change;
                 playerP[i] = playerP[i-1] + change;
-                splitP[i] = playerP[i] + renc;
+                splitP[i] = playerP[i] + splitOffset;
             }
             
             resetData();
@@ -1306,28 +1306,28 @@ namespace BlackJack
                 Vector2 pPoint = new Vector2(100, 115);
                 spriteBatch.DrawString(cardF, house.score.ToString(), pPoint, textC);
             }
-            Vector2 money1 = new Vector2(100,540);
-            String m1 = "Cash:" + money.money.ToString("C0000");
-            spriteBatch.DrawString(moneyF,m1,money1,textC);
-            Vector2 wage1 = new Vector2(100,575);
-            String wag1;
+            Vector2 cashP = new Vector2(100,540);
+            String cash = "Cash:" + money.money.ToString("C0000");
+            spriteBatch.DrawString(moneyF,cash,cashP,textC);
+            Vector2 betP = new Vector2(100,575);
+            String bet;
             if (money.insured)
             {
                 // When insured, the bet line also shows the insurance stake of half the wager,
                 // using integer division, so a 25 bet shows 12.
                 int half = money.wager / 2;
-                wag1 = "Bet: " + money.wager.ToString("C00") + ", " + half.ToString("C00");
+                bet = "Bet: " + money.wager.ToString("C00") + ", " + half.ToString("C00");
             }
             else
             {
-                wag1 = "Bet: " + money.wager.ToString("C00");
+                bet = "Bet: " + money.wager.ToString("C00");
             }
-            spriteBatch.DrawString(moneyF, wag1, wage1, textC);
+            spriteBatch.DrawString(moneyF, bet, betP, textC);
             
-            Rectangle w = new Rectangle(85, 605, 40, 57);
-            spriteBatch.Draw(leftTriggerT, w, Color.White);
-            Vector2 w1 = new Vector2(120, 610);
-            spriteBatch.DrawString(moneyF, " - Actions", w1, textC);
+            Rectangle triggerR = new Rectangle(85, 605, 40, 57);
+            spriteBatch.Draw(leftTriggerT, triggerR, Color.White);
+            Vector2 actionsP = new Vector2(120, 610);
+            spriteBatch.DrawString(moneyF, " - Actions", actionsP, textC);
 
             // Drawing order sets what lies on top: the hand being played is drawn last so it
             // overlaps the other hand.
@@ -1579,22 +1579,18 @@ namespace BlackJack
                     pos.X = pos.X - 6;
                     tot *= 4;
                 }
-                // tot is the number of cards of this rank in the full shoe, so val is how many
-                // have been dealt: 8 decks give 32 of each rank, and the "10" column holds 10, J,
-                // Q and K, so it gets 4 times that, 128. This assumes deck.count holds the cards
-                // still left in the shoe, which is how the "Used" and "Left" labels line up with
-                // it.
-                int val = tot - deck.count[i];
-                Vector2 pos1 = pos;
-                Vector2 pos2 = new Vector2(pos1.X, pos1.Y);
-                Vector2 pos3 = new Vector2(pos1.X, pos1.Y + 28);
-                Vector2 pos4 = new Vector2(pos1.X, pos1.Y + 56);
-                int x = i + 1;
-                spriteBatch.DrawString(dataF, x.ToString(), pos2
+                // tot is the number of cards of this rank in the full shoe: 8 decks give 32 of
+                // each rank, and the "10" column holds 10, J, Q and K, so it gets 4 times that,
+                // 128. deck.count holds the cards dealt (the "Used" row), so left is the "Left" row.
+                int left = tot - deck.count[i];
+                Vector2 usedP = new Vector2(pos.X, pos.Y + 28);
+                Vector2 leftP = new Vector2(pos.X, pos.Y + 56);
+                int rank = i + 1;
+                spriteBatch.DrawString(dataF, rank.ToString(), pos
                         , Color.Black);
-                spriteBatch.DrawString(dataF, deck.count[i].ToString(), pos3
+                spriteBatch.DrawString(dataF, deck.count[i].ToString(), usedP
                 , Color.Black);
-                spriteBatch.DrawString(dataF, val.ToString(), pos4
+                spriteBatch.DrawString(dataF, left.ToString(), leftP
                 , Color.Black);
                 pos.X = pos.X + 51;
             }
@@ -1631,9 +1627,8 @@ namespace BlackJack
                 start += spacing;                
             }
             double bust = 1 - sOProb;
-            Vector2 dPos = start;
             String s2 = "Bust " + bust.ToString("0.0000");
-            spriteBatch.DrawString(dataF, s2, dPos, Color.Black);
+            spriteBatch.DrawString(dataF, s2, start, Color.Black);
         }
 
         protected void DrawProbTable()
