@@ -219,8 +219,6 @@ namespace BlackJack
         protected void resetData()
         {
             wTurn = Turn.playerTurn;
-            // hCnt starts at 1, not 0, so housePlays does not play its extra deal sound on a
-            // freshly reset hand.
             hCnt = 1;
             cCnt = 0;
             mCnt = 0;
@@ -503,8 +501,6 @@ namespace BlackJack
                     money.increaseWager();
                 }
 
-                // The previous states are saved only while not paused, so the pause press is not
-                // seen again as a new edge.
                 prevKeyState = keyState;
                 prevGamePadState = gamePadState;
             }
@@ -732,7 +728,7 @@ namespace BlackJack
             ret = true;
             // If this draw set the shoe's shuffle flag, the "Shuffling" banner is shown for 50
             // frames. That also stops further deals until it runs out, and Update clears the flag
-            // after another 50 frames.
+            // over the same 50 frames.
             if (deck.shuffleF)
             {
                 banShuffle.activate("Shuffling");
@@ -747,17 +743,15 @@ namespace BlackJack
         /// </summary>
         protected void housePlays()
         {
-            // hCnt is 0 only right after the house has drawn, and here the house has just two
-            // cards. Given the Update order, this plays the card sound when the turn first passes
-            // to the house.
+            // The last step of the deal leaves hCnt at 0 until the house's turn, so this plays the
+            // card sound once, when the turn first passes to the house with its two cards.
             if (house.cards.Count == 2 && hCnt == 0)
             {
                 soundBank.PlayCue("DealCard");
             }
             hCnt++;
-            // Each house draw waits del frames. At house.score of 17 or more the house stands, so
-            // it stands on every 17, soft or hard if Hand scores aces that way, and houseDone
-            // starts the winner check.
+            // Each house draw waits del frames. The house stands on any 17 or more, soft or hard,
+            // and houseDone starts the winner check.
             if (hCnt > del)
             {
                 if (house.score < 17)
@@ -873,7 +867,7 @@ namespace BlackJack
             }
         }
         /// <summary>
-        /// This will switch the turn to the house after a 2 second delay.
+        /// This will switch the turn to the house after a delay of about 70 frames.
         /// </summary>
         /// <param name="now"></param>
         protected void passToHouse(bool now)
@@ -1056,8 +1050,7 @@ namespace BlackJack
             }
             
             // Ranks run from 1 (ace) to 10, where 10 also covers the face cards. tempAdd gives the
-            // total this hand would have after that rank. It is assumed not to change the hand,
-            // since the same hand is used for all ten ranks.
+            // total this hand would have after that rank, without adding the card.
             for (int i = 1; i < 11; i++)
             {
                 double val = estPlayer.prob[i];
@@ -1110,9 +1103,8 @@ namespace BlackJack
                 switch (cCnt)
                 {
                     case (1):
-                        // The hole card is dealt with false. Going by decideWinner, which counts
-                        // house.cards[0] itself at the end of the hand, the false appears to stop
-                        // the card from entering the live count until it is shown.
+                        // The hole card is dealt with false, which keeps it out of the count until
+                        // decideWinner counts house.cards[0] at the end of the hand.
                         added = dealCard(house, false);
                         break;
                     case (2):
@@ -1149,7 +1141,7 @@ namespace BlackJack
             }
         }
         /// <summary>
-        /// This will delay for about 2 seconds after the House has busted or and then
+        /// This will delay for about 2 seconds after the House has finished and then
         /// call decideWinner for the player and the split hand.
         /// </summary>
         protected void pickWinners()
@@ -1240,8 +1232,8 @@ namespace BlackJack
                 b.displayPush();
             }
 
-            // As used here, 1 means insurance paid and 2 means insurance lost. Any other value
-            // shows no banner, presumably because no insurance was taken.
+            // checkInsurance gives 1 when insurance is paid, 2 when it is lost and 0 when none was
+            // taken.
             int ins = money.checkInsurance(house.blackJack);
             if (ins == 1) //won
             {
