@@ -604,35 +604,35 @@ namespace BlackJack
                     mBanner.shift.Y = 400;
                     mBanner.activate("Pull the Left Trigger at any time to see \nthe options currently available to you.");
                     mBanner.drawSquare = true;
-                    mBanner.redR = new Rectangle(80,605,180,50);
+                    mBanner.squareR = new Rectangle(80,605,180,50);
                     break;
                 case (4):
                     mBanner.shift.X = 0;
                     mBanner.shift.Y = 150;
                     mBanner.activate("The current card count is displayed here. This game uses an 8 deck shoe, so\nthere are 32 cards of each rank. The 10, J, Q, and K are all counted under\nthe \"10\" heading because they all have a game value of 10. The \"Left\" row\nshows the number of cards remaining in the deck, while the \"Used\"  row \nshows the number that have already been played.");
                     mBanner.drawSquare = true;
-                    mBanner.redR = new Rectangle(255, 540, 625, 110);
+                    mBanner.squareR = new Rectangle(255, 540, 625, 110);
                     break;
                 case (5):
                     mBanner.shift.X = 180;
                     mBanner.shift.Y = 0;
                     mBanner.activate("The probabilities calculated using the \ncurrent card count are on the right.");
                     mBanner.drawSquare = true;
-                    mBanner.redR = new Rectangle(875,55,330,605);
+                    mBanner.squareR = new Rectangle(875,55,330,605);
                     break;
                 case (6):
                     mBanner.shift.X = 190;
                     mBanner.shift.Y = 0;
                     mBanner.activate("The \"House Probabilities\" section is \non the top. The \"==\" column displays \nthe odds that the House will have \na hand of \"val\" at the end of its\nturn. The \">=\" is the probability\nthat the House will have a hand of\n\"val\" or greater without going Bust.");
                     mBanner.drawSquare = true;
-                    mBanner.redR = new Rectangle(875, 55, 330,245);
+                    mBanner.squareR = new Rectangle(875, 55, 330,245);
                     break;
                 case (7):
                     mBanner.shift.X = 190;
                     mBanner.shift.Y = 200;
                     mBanner.activate("The \"Player Probabilities\" has similiar\ninformation, however, the probabilities \nare telling you the odds of what will \nhappen for your next \"Hit.\"");
                     mBanner.drawSquare = true;
-                    mBanner.redR = new Rectangle(875, 300, 330, 355);
+                    mBanner.squareR = new Rectangle(875, 300, 330, 355);
                     break;
                 case (8):
                     if (Guide.IsTrialMode)

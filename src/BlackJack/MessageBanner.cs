@@ -9,7 +9,7 @@ namespace BlackJack
 {
     /// <summary>
     /// A tutorial banner: a shadowed box with text, an A-Continue or Back-Exit prompt, and an
-    /// optional highlight frame around redR. It draws nothing unless active.
+    /// optional highlight frame around squareR. It draws nothing unless active.
     /// </summary>
     class MessageBanner
     {
@@ -21,7 +21,7 @@ namespace BlackJack
         public string words;
 
         public Rectangle rect;
-        public Rectangle redR;
+        public Rectangle squareR;
         public Rectangle shadowR;
 
         Color colorT;
@@ -127,7 +127,7 @@ namespace BlackJack
                     sb.DrawString(messageF, " - Exit", backButtonP, colorT);
                 }
 
-                // Frame thickness is 5 px. Top, left and right lie inside redR, while the bottom
+                // Frame thickness is 5 px. Top, left and right lie inside squareR, while the bottom
                 // strip sits just below it. The frame ignores shift.
                 int width = 5;
 
@@ -136,19 +136,19 @@ namespace BlackJack
                     Color c = Color.GreenYellow;
 
                     // draw top of square
-                    Rectangle topR = new Rectangle(redR.X, redR.Y, redR.Width, width);
+                    Rectangle topR = new Rectangle(squareR.X, squareR.Y, squareR.Width, width);
                     sb.Draw(backT, topR, c);
 
                     // draw left side
-                    Rectangle leftR = new Rectangle(redR.X, redR.Y, width, redR.Height);
+                    Rectangle leftR = new Rectangle(squareR.X, squareR.Y, width, squareR.Height);
                     sb.Draw(backT, leftR, c);
 
                     // draw bottom
-                    Rectangle bottomR = new Rectangle(redR.X, redR.Y + redR.Height, redR.Width, width);
+                    Rectangle bottomR = new Rectangle(squareR.X, squareR.Y + squareR.Height, squareR.Width, width);
                     sb.Draw(backT, bottomR, c);
 
                     // draw right side
-                    Rectangle rightR = new Rectangle(redR.X + redR.Width - width, redR.Y, width, redR.Height);
+                    Rectangle rightR = new Rectangle(squareR.X + squareR.Width - width, squareR.Y, width, squareR.Height);
                     sb.Draw(backT, rightR, c);
                 }
             }
