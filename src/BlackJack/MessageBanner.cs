@@ -82,7 +82,7 @@ namespace BlackJack
             {
                 Vector2 size = this.messageF.MeasureString(words);
                 // Padding of 20 wide and 50 tall leaves room for the 35 px prompt row 45 px above
-                // the bottom. Text of 300x60 gives a 320x110 box.
+                // the bottom.
                 rect.Width = (int)size.X + 20;
                 rect.Height = (int)size.Y + 50;
 
@@ -115,7 +115,7 @@ namespace BlackJack
                 {
                     Rectangle aButtonR = new Rectangle(shiftRect.X + 50, shiftRect.Bottom - 45, 35, 35);
                     sb.Draw(aButtonT, aButtonR, Color.White);
-                    Vector2 aButtonP = new Vector2((int)(aButtonR.X + 35), (int)aButtonR.Y);
+                    Vector2 aButtonP = new Vector2(aButtonR.X + 35, aButtonR.Y);
                     sb.DrawString(messageF, " - Continue", aButtonP, colorT);
                 }
 
@@ -123,7 +123,7 @@ namespace BlackJack
                 {
                     Rectangle backButtonR = new Rectangle(shiftRect.X + 50, shiftRect.Bottom - 45, 35, 35);
                     sb.Draw(backButtonT, backButtonR, Color.White);
-                    Vector2 backButtonP = new Vector2((int)(backButtonR.X + 35), (int)backButtonR.Y);
+                    Vector2 backButtonP = new Vector2(backButtonR.X + 35, backButtonR.Y);
                     sb.DrawString(messageF, " - Exit", backButtonP, colorT);
                 }
 
