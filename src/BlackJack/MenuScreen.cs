@@ -154,7 +154,7 @@ namespace BlackJack
                 position.Y += menuEntry.GetHeight(this);
             }
 
-            Vector2 point_v = new Vector2(150, 80); //possible more instances (header type)
+            Vector2 titlePosition = new Vector2(150, 80);
 
             // The pivot is a quarter of the title's size, and the 1.25 scale and position are
             // applied around that point.
@@ -165,10 +165,10 @@ namespace BlackJack
             float scale = 1.25f;
 
             //falling out/ transition part
-            point_v.Y -= transitionOffset * 100;
+            titlePosition.Y -= transitionOffset * 100;
 
             // As the offset grows the title rises, up to 100 px.
-            spriteBatch.DrawString(font, menuTitle, point_v, color, 0,
+            spriteBatch.DrawString(font, menuTitle, titlePosition, color, 0,
                                    origin, scale, SpriteEffects.None, 0);
             spriteBatch.End();
         }
