@@ -46,10 +46,9 @@ namespace BlackJack
         //Draws background images
         public override void Draw(GameTime gameTime)
         {
-            Microsoft.Xna.Framework.Graphics.SpriteBatch spriteBatch = ScreenManager.SpriteBatch;
-            Microsoft.Xna.Framework.Graphics.Viewport viewport = ScreenManager.GraphicsDevice.Viewport;
-            //seems generic viewport rect
-            Microsoft.Xna.Framework.Rectangle fullscreen = new Microsoft.Xna.Framework.Rectangle(0, 0, viewport.Width, viewport.Height);
+            SpriteBatch spriteBatch = ScreenManager.SpriteBatch;
+            Viewport viewport = ScreenManager.GraphicsDevice.Viewport;
+            Rectangle fullscreen = new Rectangle(0, 0, viewport.Width, viewport.Height);
 
             byte fade = TransitionAlpha;
             
