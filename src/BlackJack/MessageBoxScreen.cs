@@ -145,11 +145,11 @@ namespace BlackJack
             Viewport viewport = ScreenManager.GraphicsDevice.Viewport;
             Vector2 viewportSize = new Vector2(viewport.Width, viewport.Height);
             Vector2 textSize = font.MeasureString(message);
-            // Centres the text. An 800x480 viewport with 300x120 text puts it at (250,180).
+            // Centres the text.
             Vector2 textPosition = (viewportSize - textSize) / 2;
 
             // The backing gradient pads the text by 32 pixels left and right, and 16 above and
-            // below. 300x120 text gives a 364x152 box.
+            // below.
             Rectangle gradientD = new Rectangle(    (int)textPosition.X - 32, 
                                                     (int)textPosition.Y - 16, 
                                                     (int)textSize.X + 64, 

@@ -128,7 +128,6 @@ namespace BlackJack
             Viewport viewport = ScreenManager.GraphicsDevice.Viewport;
             Vector2 viewportSize = new Vector2(viewport.Width, viewport.Height);
             Vector2 textSize = messageF.MeasureString(message);
-            // On a 1280x720 viewport, text measuring 400x100 starts at (440, 310).
             Vector2 textPosition = (viewportSize - textSize) / 2;
 
             // The background includes a border somewhat larger than the text itself.
@@ -141,13 +140,13 @@ namespace BlackJack
             // has to line up with the gap left before "- Main Menu".
             Rectangle AButtonRect = new Rectangle((int)textPosition.X + 32, (int)textPosition.Y + 96+5, 40, 40);
 
-            Color messageC = new Color(255, 255, 255, (int)TransitionAlpha);
+            Color buttonC = new Color(255, 255, 255, (int)TransitionAlpha);
 
             // Draw the background rectangle.
             spriteBatch.Begin();
 
             spriteBatch.Draw(grayT, back, backC);
-            spriteBatch.Draw(AButtonT, AButtonRect, messageC);
+            spriteBatch.Draw(AButtonT, AButtonRect, buttonC);
             spriteBatch.DrawString(messageF, message,  textPosition, Color.Black);
 
             spriteBatch.End();
