@@ -10,7 +10,7 @@ public class GameplayTests : Harness
 
     Hand Hand(string name) { return F<Hand>(g, name); }
     MoneyHandler Money { get { return F<MoneyHandler>(g, "money"); } }
-    int Step_ { get { return F<int>(g, "tCnt"); } }
+    int TutorialStep { get { return F<int>(g, "tCnt"); } }
     string Turn { get { return F<object>(g, "wTurn").ToString(); } }
     string Words(string banner) { return F<string>(F<object>(g, banner), "words"); }
 
@@ -38,7 +38,7 @@ public class GameplayTests : Harness
         Press(Keys.H);
         Step(120);
         Press(10, Keys.H, Keys.H, Keys.H, Keys.H, Keys.H, Keys.H, Keys.H);
-        Assert.Equal(9, Step_);
+        Assert.Equal(9, TutorialStep);
     }
 
     void NextHand()
@@ -53,7 +53,7 @@ public class GameplayTests : Harness
         Play(false);
         Assert.StartsWith(" Welcome to Blackjack Card Counter.", Words("mBanner"));
         Press(Keys.H);
-        Assert.Equal(2, Step_);
+        Assert.Equal(2, TutorialStep);
         Step(120);
         Assert.Equal(2, Hand("player").cards.Count);
         Assert.Equal(2, Hand("house").cards.Count);
@@ -280,7 +280,7 @@ public class GameplayTests : Harness
         }
         Assert.True(F<bool>(g, "trialOver"));
         Press(120, Keys.H);
-        Assert.Equal(10, Step_);
+        Assert.Equal(10, TutorialStep);
         Assert.StartsWith("Thanks for playing.", Words("mBanner"));
         Assert.Empty(Hand("player").cards);           // and no further hand is dealt
     }
