@@ -45,7 +45,7 @@ namespace BlackJack
         Texture2D probTableT;
         Texture2D blankTableRowT;
         Texture2D countTableRowT;
-        Texture2D leatherT;
+        Texture2D woodT;
         Texture2D grayT;
 
         Texture2D leftTriggerT;
@@ -256,7 +256,7 @@ namespace BlackJack
             probTableT = content.Load<Texture2D>(@"Sprites\ProbTable");
             blankTableRowT = content.Load<Texture2D>(@"Sprites\BlankTable");
             countTableRowT = content.Load<Texture2D>(@"Sprites\CountTable");
-            leatherT = content.Load<Texture2D>(@"Sprites\wood");
+            woodT = content.Load<Texture2D>(@"Sprites\wood");
             grayT = content.Load<Texture2D>(@"Sprites\gray");
 
             leftTriggerT = content.Load<Texture2D>(@"Sprites\LeftTriggerButton");
@@ -1274,7 +1274,7 @@ namespace BlackJack
         {
             spriteBatch.Begin();
             Rectangle screenRect = new Rectangle(0,0,1280,720);
-            spriteBatch.Draw(leatherT, screenRect, Color.White);
+            spriteBatch.Draw(woodT, screenRect, Color.White);
             // The felt is drawn twice, once dimmed and 10 pixels larger, to give the table a
             // shadow edge.
             screenRect = new Rectangle(0,0,850, 540);
