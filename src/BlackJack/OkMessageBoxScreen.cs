@@ -16,7 +16,7 @@ namespace BlackJack
         #region Fields
 
         string message;
-        Texture2D grayT;
+        Texture2D gradientT;
         Texture2D AButtonT;
 
         SpriteFont messageF;
@@ -79,7 +79,7 @@ namespace BlackJack
         {
             ContentManager content = ScreenManager.Game.Content;
 
-            grayT = content.Load<Texture2D>("gradient");
+            gradientT = content.Load<Texture2D>("gradient");
             AButtonT = content.Load<Texture2D>(@"Sprites\AButton");
             messageF = content.Load<SpriteFont>(@"Font\TutorialFont");
         }
@@ -145,7 +145,7 @@ namespace BlackJack
             // Draw the background rectangle.
             spriteBatch.Begin();
 
-            spriteBatch.Draw(grayT, back, backC);
+            spriteBatch.Draw(gradientT, back, backC);
             spriteBatch.Draw(AButtonT, AButtonRect, buttonC);
             spriteBatch.DrawString(messageF, message,  textPosition, Color.Black);
 
