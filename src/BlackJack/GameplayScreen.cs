@@ -1305,8 +1305,7 @@ namespace BlackJack
             String bet;
             if (money.insured)
             {
-                // When insured, the bet line also shows the insurance stake of half the wager,
-                // using integer division, so a 25 bet shows 12.
+                // When insured, the bet line also shows the insurance stake of half the wager.
                 int half = money.wager / 2;
                 bet = "Bet: " + money.wager.ToString("C00") + ", " + half.ToString("C00");
             }
@@ -1598,8 +1597,7 @@ namespace BlackJack
 
             // sProb[i] is the running total from 21 down to i, giving the ">=" column: the chance
             // the house ends on i or higher without busting. The bust figure is 1 minus the total
-            // over 1..21. For example, if prob[21] is 0.10 and prob[20] is 0.15, then sProb[20] is
-            // 0.25.
+            // over 1..21.
             double[] sProb = new double[22];
             sProb[21] = prob.prob[21];
             double sOProb = prob.prob[21];
