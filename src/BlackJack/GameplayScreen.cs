@@ -728,7 +728,7 @@ namespace BlackJack
             ret = true;
             // If this draw set the shoe's shuffle flag, the "Shuffling" banner is shown for 50
             // frames. That also stops further deals until it runs out, and Update clears the flag
-            // over the same 50 frames.
+            // about the same 50 frames later.
             if (deck.shuffleF)
             {
                 banShuffle.activate("Shuffling");
