@@ -43,11 +43,9 @@ namespace Blackjack {
 		public BlackjackForm() {
 			InitializeComponent();
 			// Double-buffered user painting keeps the card redraws from flickering on invalidate.
-			ControlStyles UserPaint;
-			UserPaint = ControlStyles.AllPaintingInWmPaint
+			SetStyle(ControlStyles.AllPaintingInWmPaint
 				| ControlStyles.DoubleBuffer
-				| ControlStyles.UserPaint;
-			SetStyle(UserPaint, true);
+				| ControlStyles.UserPaint, true);
 			BetFormNew();
 			GameNew();
 			StaUserUpdate();
