@@ -662,25 +662,25 @@ namespace Blackjack {
 
 			// Default outcome is a player win. The checks run in priority order: tie, both bust,
 			// dealer natural, player natural, player bust, dealer higher.
-			int caseSwitch = 4;
+			int outcome = 4;
 			if (DealerTotal == UserTotal) {
-				caseSwitch = 3;
+				outcome = 3;
 			} else if (DealerTotal > 21 && UserTotal > 21) {
-					caseSwitch = 2;
+				outcome = 2;
 			} else if (DealerCard[2] == -1
 				&& (DealerCard[0] < 4 && DealerCard[1] > 35
 				|| DealerCard[0] > 35 && DealerCard[1] < 4)) {
-				caseSwitch = 0;
+				outcome = 0;
 			} else if (UserCard[2] == -1
 				&& (UserCard[0] < 4 && UserCard[1] > 35
 				|| UserCard[0] > 35 && UserCard[1] < 4)) {
-				caseSwitch = 5;
+				outcome = 5;
 			} else if (DealerTotal <= 21 && UserTotal > 21) {
-				caseSwitch = 1;
+				outcome = 1;
 			} else if (DealerTotal <= 21 && DealerTotal > UserTotal) {
-				caseSwitch = 0;
+				outcome = 0;
 			}
-			switch (caseSwitch) {
+			switch (outcome) {
 				case 0: { //player loses
 					UserBudget -= UserBet;
 					if (UserBudget < 0) {
@@ -725,7 +725,7 @@ namespace Blackjack {
 				}
 			}
 			StaUserUpdate();
-			switch (caseSwitch) {
+			switch (outcome) {
 				case 0: { //player loses
 					DialogResult = MessageBox.Show("Play Again?",
 						"You Lost", MessageBoxButtons.YesNoCancel,
