@@ -177,7 +177,7 @@ namespace Blackjack {
 			int Row = Height / 2;
 			int Right = Column + 39;
 			int Bottom = Row + 2;
-			bool inUserCards = false;
+			bool onCard = false;
 			//Top Card
 			if (!Stand && e.X >= Column - 154 && e.X <= Column + 154) {
 				if (e.X >= Column - 39 && e.X <= Right
@@ -192,11 +192,11 @@ namespace Blackjack {
 						}
 						if (e.X <= Right && e.Y <= Bottom
 							&& UserCard[bit] == -1) { //Right most visible card
-							inUserCards = true;
+							onCard = true;
 						}
 						bit++;
-					} while(bit < UserCard.Length && e.X < Right && !inUserCards);
-					if (inUserCards) {
+					} while(bit < UserCard.Length && e.X < Right && !onCard);
+					if (onCard) {
 						if (e.Button == MouseButtons.Left) {
 							if (UserCard[0] == -1) {
 								GameStart();
@@ -227,12 +227,12 @@ namespace Blackjack {
 					Right = Column + 70;
 					do {
 						if (e.X <= Column && UserCard[bit] >= 0) {
-							inUserCards = true;
+							onCard = true;
 						}
 						Column += 14;
 						bit++;
-					} while (Column < Right && !inUserCards);
-					if (inUserCards) {
+					} while (Column < Right && !onCard);
+					if (onCard) {
 						if (e.Button == MouseButtons.Left) {
 							UserStand();
 						}
@@ -244,12 +244,12 @@ namespace Blackjack {
 					Right = Column + 70;
 					do {
 						if (e.X <= Column && DealerCard[bit] >= 0) {
-							inUserCards = true;
+							onCard = true;
 						}
 						Column += 14;
 						bit++;
-					} while (Column < Right && !inUserCards);
-					if (inUserCards) {
+					} while (Column < Right && !onCard);
+					if (onCard) {
 						if (e.Button == MouseButtons.Left) {
 							Stand = true;
 							Invalidate();
@@ -270,7 +270,7 @@ namespace Blackjack {
 							// The table minimum, budget and bet are swapped out so that the bet
 							// dialog caps the insurance stake at half the main bet with no
 							// minimum. All three are restored afterwards.
-							byte YTemp = MinimumBet;
+							byte MinimumTemp = MinimumBet;
 							double BudgetTemp = UserBudget;
 							int BetTemp = UserBet;
 							MinimumBet = 0;
@@ -288,7 +288,7 @@ namespace Blackjack {
 							} else {
 								UserBudget -= UserBet;
 							}
-							MinimumBet = YTemp;
+							MinimumBet = MinimumTemp;
 							UserBet = BetTemp;
 						}
 					}
