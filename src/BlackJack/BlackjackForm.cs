@@ -398,11 +398,11 @@ namespace Blackjack {
 					GameNew();
 				}
 			} else {
-				for (int Temp = 0; Temp < DealerCard.Length; Temp++) {
-					DealerCard[Temp] = -1;
+				for (int i = 0; i < DealerCard.Length; i++) {
+					DealerCard[i] = -1;
 				}
-				for (int Temp = 0; Temp < UserCard.Length; Temp++) {
-					UserCard[Temp] = -1;
+				for (int i = 0; i < UserCard.Length; i++) {
+					UserCard[i] = -1;
 				}
 				Stand = false;
 				MenuGameNew.Enabled = false;
@@ -461,8 +461,8 @@ namespace Blackjack {
 				// A new generator is seeded from the current millisecond on every retry, so
 				// repeated tries within the same millisecond give the same card until the clock
 				// moves on.
-				Random DrawCard = new Random(DateTime.Now.Millisecond);
-				drawnCard = DrawCard.Next(52);
+				Random Generator = new Random(DateTime.Now.Millisecond);
+				drawnCard = Generator.Next(52);
 				Bit = 0;
 				AlreadyDrawn = false;
 				// A drawn index counts as taken if it is already in either hand, not just the one
