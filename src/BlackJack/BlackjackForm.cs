@@ -550,7 +550,7 @@ namespace Blackjack {
 				}
 				// Clears any earlier dialog answer so that callers can tell this hit did not end
 				// the hand.
-				DialogResult = new DialogResult();
+				DialogResult = DialogResult.None;
 			}
 		}
 
