@@ -182,9 +182,9 @@ namespace Blackjack {
 			if (!Stand && e.X >= Column - 154 && e.X <= Column + 154) {
 				if (e.X >= Column - 39 && e.X <= Right
 					&& e.Y >= Row - 97 && e.Y <= Bottom) {
-					// The deck is drawn as a stack whose cards are offset. At certain stack
-					// positions the clickable right and bottom edges shrink by 2 px and 1 px, so
-					// only the visible top card accepts the click.
+					// The deck is drawn as a stack that shrinks as the hand grows. The loop walks
+					// to the first empty slot of the hand, moving the clickable right and bottom
+					// edges in by 2 px and 1 px at slots 1, 2, 4 and 7.
 					do {
 						if (bit == 1 || bit == 2 || bit == 4 || bit == 7) {
 							Bottom--;
