@@ -1,6 +1,6 @@
-// Tests of the C# Windows Forms Blackjack: one per job through the forms' own handlers, then the
-// rules they rest on. Modal windows (message boxes, the Bet, Deck and Options windows) are
-// answered by a timer that runs the steps each test queues, so the program itself is unchanged.
+// Tests of the C# Windows Forms Blackjack: one per player action through the forms' own
+// handlers, then the rules they rest on. Modal windows (message boxes, the Bet, Deck and Options
+// windows) are answered by a timer that runs the steps each test queues.
 using System;
 using System.Collections.Generic;
 using System.Linq;
