@@ -28,7 +28,7 @@ Public Class form1
     Dim intinfinite As Integer
     Dim intMatchOption As Integer
     Dim intSum As Integer
-    Dim intDealer As Integer
+    Dim intDealerDraw As Integer
     Dim intdraw As Integer
     Dim intDealerSum As Integer
     Dim decStarting As Decimal
@@ -324,9 +324,9 @@ Public Class form1
 
 
             If intDealerSum < 17 Then
-                intDealer = Int(13 * Rnd() + 1)
+                intDealerDraw = Int(13 * Rnd() + 1)
             End If
-            Select Case intDealer
+            Select Case intDealerDraw
                 Case "1"
                     ' The dealer's ace uses the same 11-if-under-11 rule as the player's, and the
                     ' same later downgrade below.
