@@ -34,7 +34,7 @@ Public Class form1
     Dim decStarting As Decimal
     Public PubGames As Integer
     Public PubDraw As Integer
-    Public PubCash As Integer
+    Public PubMaxCash As Integer
     Public PubBlackJacks As Integer
     Public PubMinTimer As Integer
     Public PubSecTimer As Integer
@@ -231,11 +231,11 @@ Public Class form1
     ''' </summary>
     Sub btnClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClear.Click
 
-        ' PubCash keeps the highest balance seen. The text is converted to a number for the
+        ' PubMaxCash keeps the highest balance seen. The text is converted to a number for the
         ' comparison.
-        If PubCash < txtDollars.Text Then
+        If PubMaxCash < txtDollars.Text Then
 
-            PubCash = txtDollars.Text
+            PubMaxCash = txtDollars.Text
         End If
 
         ' The guard avoids dividing by zero losses. For example, 9 wins and 2 losses gives 4.5.
@@ -736,12 +736,12 @@ Public Class form1
     End Sub
 
     ''' <summary>
-    ''' Choosing a starting amount also switches to points mode, and resets PubCash to that amount
-    ''' as the new high mark.
+    ''' Choosing a starting amount also switches to points mode, and resets PubMaxCash to that
+    ''' amount as the new high mark.
     ''' </summary>
     Public Sub mnuStarting1000_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuStarting1000.Click
         decStarting = 1000
-        PubCash = 1000
+        PubMaxCash = 1000
         lblDollarSign.Show()
         txtDollars.Show()
         intPoints = 1
@@ -757,7 +757,7 @@ Public Class form1
 
     Public Sub mnuStarting500_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuStarting500.Click
         decStarting = 500
-        PubCash = 500
+        PubMaxCash = 500
         lblDollarSign.Show()
         txtDollars.Show()
         intPoints = 1
@@ -773,7 +773,7 @@ Public Class form1
 
     Public Sub mnuStarting100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuStarting100.Click
         decStarting = 100
-        PubCash = 100
+        PubMaxCash = 100
         lblDollarSign.Show()
         txtDollars.Show()
         intPoints = 1
@@ -815,7 +815,7 @@ Public Class form1
         decStarting = 1000
         btnClear.Enabled = False
         btnStand.Enabled = False
-        PubCash = 0
+        PubMaxCash = 0
         txtDollars.Text = 0
         PubRatio = 0
 

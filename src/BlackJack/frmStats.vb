@@ -12,7 +12,7 @@ Public Class frmStats
         txtGames.Text = CStr(form1.PubGames)
         txtTie.Text = CStr(form1.PubDraw)
         txtRatio.Text = CStr(form1.PubRatio)
-        txtMaxCash.Text = "$ " & CStr(form1.PubCash)
+        txtMaxCash.Text = "$ " & CStr(form1.PubMaxCash)
         txtBlackJacks.Text = CStr(form1.PubBlackJacks)
         txtPlayed.Text = form1.PubHourTimer & " : " & form1.PubMinTimer & " : " & form1.PubSecTimer
         Me.Focus()
