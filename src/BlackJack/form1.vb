@@ -87,16 +87,13 @@ Public Class form1
 
         txtHand.Text = intSum
 
-        ' Rnd returns a value in [0, 1), so this gives 1 to 13. For example, Rnd 0.999 gives
-        ' Int(13.987) = 13.
+        ' A card from 1 (ace) to 13 (king).
         intdraw = Int(13 * Rnd() + 1)
-        ' The string case labels are compared as numbers against the integer draw. Cases 11 to 13
-        ' are face cards worth 10.
+        ' Cases 11 to 13 are face cards worth 10.
         Select Case intdraw
             Case "1"
 
-                ' The ace counts 11 only when the total stays at 21 or less. For example, 10 + 11
-                ' = 21, but 11 + 1 = 12.
+                ' The ace counts 11 only when the total stays at 21 or less.
                 If intSum < 11 Then
                     intSum = intSum + 11
                     intace = 1
@@ -155,8 +152,7 @@ Public Class form1
                 PicKing.Show()
         End Select
         txtHand.Text = intSum
-        ' The soft ace is downgraded before the bust test. For example, ace(11) + 9 + 5 = 25
-        ' becomes 15, so the hand continues.
+        ' The soft ace is downgraded before the bust test.
         If intSum > 21 Then
             If intace = 1 Then
                 intSum = intSum - 10
@@ -231,14 +227,13 @@ Public Class form1
     ''' </summary>
     Sub btnClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClear.Click
 
-        ' PubMaxCash keeps the highest balance seen. The text is converted to a number for the
-        ' comparison.
+        ' PubMaxCash keeps the highest balance seen.
         If PubMaxCash < txtDollars.Text Then
 
             PubMaxCash = txtDollars.Text
         End If
 
-        ' The guard avoids dividing by zero losses. For example, 9 wins and 2 losses gives 4.5.
+        ' The guard avoids dividing by zero losses.
         If LoseCount > 0 Then
             PubRatio = WinCount / LoseCount
         End If
@@ -884,8 +879,7 @@ Public Class form1
     End Sub
 
     ''' <summary>
-    ''' Fires every 1000 ms. Seconds and minutes roll over at 59, and hours have no upper limit. For
-    ''' example, 59:59 becomes 1:00:00.
+    ''' Fires every 1000 ms. Seconds and minutes roll over at 59, and hours have no upper limit.
     ''' </summary>
     Private Sub tmrSeconds_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSeconds.Tick
         If PubSecTimer < 59 Then
