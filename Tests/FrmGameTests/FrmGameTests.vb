@@ -60,7 +60,7 @@ Public Class FrmGameTests
         bets.btnBet.PerformClick()
     End Sub
 
-    Private Sub PlayAndBet50(ParamArray cards As Integer())
+    Private Sub PlayAndDeal(ParamArray cards As Integer())
         dealAtBet = cards
         game.btnPlay.PerformClick()
     End Sub
@@ -85,7 +85,7 @@ Public Class FrmGameTests
     <Theory, InlineData(50), InlineData(100), InlineData(200), InlineData(500)>
     Public Sub BetSetsTheAmountAndShowsTheSameTable(amount As Integer)
         amounts.Enqueue(amount)
-        PlayAndBet50(2, 3)
+        PlayAndDeal(2, 3)
         Assert.Equal(amount, bet)
         Assert.True(game.Visible AndAlso Not bets.Visible)
         Assert.Equal("5", game.lblTotal.Text)
@@ -94,7 +94,7 @@ Public Class FrmGameTests
     <Fact> Public Sub BetWithNoAmountChosenAsksForOne()
         amounts.Enqueue(0)
         amounts.Enqueue(200)
-        PlayAndBet50(2, 3)
+        PlayAndDeal(2, 3)
         Assert.Equal("Please choose an amount to bet", said)
         Assert.Equal(200, bet)
     End Sub
@@ -105,7 +105,7 @@ Public Class FrmGameTests
     <InlineData("Rule of five! You win! +50", 2050, 2, 3, 2, 3, 4)>
     <InlineData("Blackjack! You win! +50", 2050, 2, 3, 4, 5, 7)>
     Public Sub HitDealsCards3To5AndEndsTheHandAt21OrOver(message As String, chipsAfter As Integer, ParamArray cards As Integer())
-        PlayAndBet50(cards)
+        PlayAndDeal(cards)
         For i = 3 To cards.Length : game.btnHit.PerformClick() : Next
         Assert.Equal(message, said)
         Assert.Equal(CStr(cards.Sum()), game.lblTotal.Text)
@@ -121,7 +121,7 @@ Public Class FrmGameTests
     <InlineData("Push (tie)", 2000, "18", 10, 8, 10, 8)>
     <InlineData("Dealer bust. You win! +50", 2050, "28", 10, 8, 5, 10, 13)>
     Public Sub StandShowsTheDealersCardsAndSettlesTheBet(message As String, chipsAfter As Integer, dealerTotal As String, ParamArray cards As Integer())
-        PlayAndBet50(cards)
+        PlayAndDeal(cards)
         game.btnStand.PerformClick()
         Assert.Equal(message, said)
         Assert.Equal({CStr(cards(2)), CStr(cards(3)), dealerTotal}, {game.lblDe1.Text, game.lblDe2.Text, game.lblDTotal.Text})
@@ -131,7 +131,7 @@ Public Class FrmGameTests
     End Sub
 
     <Fact> Public Sub RestartDealsANewHandThroughBetting()
-        PlayAndBet50(2, 3, 4)
+        PlayAndDeal(2, 3, 4)
         game.btnHit.PerformClick()
         dealAtBet = {5, 6, 7}
         game.btnRestart.PerformClick()
@@ -145,7 +145,7 @@ Public Class FrmGameTests
     ' The hand after Restart settles with the amount chosen for it, not the last hand's bet.
     <Theory, InlineData("Bust -500", 1500, 12, 13), InlineData("Blackjack! You win! +500", 2500, 10, 11)>
     Public Sub RestartsTwoCardsEndTheHandWithTheBetJustChosen(message As String, chipsAfter As Integer, card1 As Integer, card2 As Integer)
-        PlayAndBet50(2, 3)
+        PlayAndDeal(2, 3)
         dealAtBet = {card1, card2}
         amounts.Enqueue(500)
         game.btnRestart.PerformClick()
@@ -154,14 +154,14 @@ Public Class FrmGameTests
     End Sub
 
     <Fact> Public Sub PlaysTwoCardsOver21EndTheHand()
-        PlayAndBet50(12, 13)
+        PlayAndDeal(12, 13)
         Assert.Equal("Bust -50", said)
         Assert.Equal(1950, chips)
         Assert.True(InFront(game.picHide3, game.btnStand) AndAlso InFront(game.btnRestart, game.picHide1))
     End Sub
 
     <Fact> Public Sub RestartWithNoChipsLeftShowsOutOfChips()
-        PlayAndBet50(2, 3)
+        PlayAndDeal(2, 3)
         chips = 0
         game.btnRestart.PerformClick()
         Assert.Equal(0, game.Controls.GetChildIndex(game.lblOut))
