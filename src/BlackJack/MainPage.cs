@@ -282,8 +282,7 @@ namespace BlackJack
                 dealWeight += 10;
                 b_dealSoft = true;
             }
-            // The hole card is still face down, so its weight is added for the check. Both 21 and
-            // 22 count as a dealer blackjack, but only on the opening two cards.
+            // The hole card is still face down, so its weight is added for the check.
             if (dealWeight + dealCard.Weight == 21 || dealWeight + dealCard.Weight == 22)
             {
                 // Two children means the hole card and one face-up card, so this is the opening
