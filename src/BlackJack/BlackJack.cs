@@ -22,8 +22,8 @@ namespace BlackJack
         private Turn wTurn;
         KeyboardState keyboardState = Keyboard.GetState();
         KeyboardState prevKeyState = Keyboard.GetState();
-        GamePadState gameState = GamePad.GetState(PlayerIndex.One);
-        GamePadState prevGameState = GamePad.GetState(PlayerIndex.One);
+        GamePadState gamePadState = GamePad.GetState(PlayerIndex.One);
+        GamePadState prevGamePadState = GamePad.GetState(PlayerIndex.One);
 
         Texture2D diamondT;
         Texture2D heartT;
@@ -35,7 +35,7 @@ namespace BlackJack
         Texture2D probTableT;
         Texture2D blankTableRowT;
         Texture2D countTableRowT;
-        Texture2D leatherT;
+        Texture2D woodT;
         Texture2D grayT;
         Texture2D leftTriggerT;
 
@@ -247,7 +247,7 @@ namespace BlackJack
             probTableT = Content.Load<Texture2D>("Sprites\\ProbTable");
             blankTableRowT = Content.Load<Texture2D>("Sprites\\BlankTable");
             countTableRowT = Content.Load<Texture2D>("Sprites\\CountTable");
-            leatherT = Content.Load<Texture2D>("Sprites\\wood");
+            woodT = Content.Load<Texture2D>("Sprites\\wood");
             grayT = Content.Load<Texture2D>("Sprites\\gray");
 
             leftTriggerT = Content.Load<Texture2D>("Sprites\\LeftTriggerButton");
@@ -290,7 +290,7 @@ namespace BlackJack
                 this.Exit();
 
             keyboardState = Keyboard.GetState();
-            gameState = GamePad.GetState(PlayerIndex.One);
+            gamePadState = GamePad.GetState(PlayerIndex.One);
 
                 // Every action fires only on the frame the key goes down, because a held key would
                 // otherwise act on every frame.
@@ -323,16 +323,16 @@ namespace BlackJack
                 }
             
                 //Buttons on the X-Box controller.
-                if (gameState.Buttons.A == ButtonState.Pressed)
+                if (gamePadState.Buttons.A == ButtonState.Pressed)
                 {
-                    if (prevGameState.Buttons.A == ButtonState.Released && inputActive == true)
+                    if (prevGamePadState.Buttons.A == ButtonState.Released && inputActive == true)
                     {
                         playerPlays();
                     }
                 }
-                if (gameState.Buttons.B == ButtonState.Pressed)
+                if (gamePadState.Buttons.B == ButtonState.Pressed)
                 {
-                    if (prevGameState.Buttons.B == ButtonState.Released && inputActive == true)
+                    if (prevGamePadState.Buttons.B == ButtonState.Released && inputActive == true)
                     {
                         stand();
                     }
@@ -340,7 +340,7 @@ namespace BlackJack
 
 
             prevKeyState = keyboardState;
-            prevGameState = gameState;
+            prevGamePadState = gamePadState;
 
 
             // pickWinners runs before housePlays, so the result is judged a frame after the house
@@ -373,7 +373,7 @@ namespace BlackJack
             //draw outer boundary of the table
             Rectangle tableGroundRect = new Rectangle(0, 0, 1280, 720);
             spriteBatch.Begin();
-            spriteBatch.Draw(leatherT, tableGroundRect, Color.White);
+            spriteBatch.Draw(woodT, tableGroundRect, Color.White);
             //draw shadow then felt square
             tableGroundRect = new Rectangle(0, 0, 850, 540);
             spriteBatch.Draw(feltT, tableGroundRect, Color.Gray);
