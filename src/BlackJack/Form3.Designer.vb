@@ -17,7 +17,7 @@ Partial Class Form3
         Me.Label1.Text = "You start with 100." & vbCrLf & vbCrLf & _
             "Choose a bet of 5, 10 or 20, then press Deal: you get two cards face up, the dealer one face up and one face down." & vbCrLf & _
             "Hit: take another card (five at most). Over 21 loses the round." & vbCrLf & _
-            "Stand: the dealer shows the hidden card and draws once under 17. You win if the dealer goes over 21 or your total is higher; ties and a dealer 21 lose." & vbCrLf & _
+            "Stand: the dealer shows the hidden card and draws until 17 or more (five cards at most). You win if the dealer goes over 21 or your total is higher; ties and a dealer 21 lose." & vbCrLf & _
             "Double: double the bet and take exactly one more card." & vbCrLf & _
             "An ace counts 11, or 1 when a hand would go over 21." & vbCrLf & _
             "New Round: play again with your total. Finish Game: end the game and see your final total." & vbCrLf & _
