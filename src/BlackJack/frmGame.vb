@@ -137,6 +137,13 @@ Public Class frmGame
             lblD2.Text = number2
         End If
 
+        SettleAt21OrOver()
+    End Sub
+
+    ''' <summary>
+    ''' Ends the hand when the player's total is 21 (a win) or over 21 (a loss).
+    ''' </summary>
+    Private Sub SettleAt21OrOver()
         If total = 21 Then
             MessageBox.Show("Blackjack! You win! +" & bet)
             ' picHide3 lies over the Hit, Stand and Double buttons, so bringing it forward blocks
@@ -220,19 +227,7 @@ Public Class frmGame
 
         ' Runs after every hit, so a 21 reached with three or four cards pays the same as a
         ' two-card 21.
-        If total = 21 Then
-            MessageBox.Show("Blackjack! You win! +" & bet)
-            picHide3.BringToFront()
-            btnRestart.BringToFront()
-            chips = chips + bet
-            lblChips.Text = "Chips: " & chips
-        ElseIf total > 21 Then
-            MessageBox.Show("Bust -" & bet)
-            picHide3.BringToFront()
-            btnRestart.BringToFront()
-            chips = chips - bet
-            lblChips.Text = "Chips: " & chips
-        End If
+        SettleAt21OrOver()
     End Sub
 
     ''' <summary>
@@ -346,20 +341,7 @@ Public Class frmGame
 
             ' Two cards can pass 21 because face cards count up to 13, e.g. Q + K = 25, so a new
             ' hand can lose at once.
-            If total > 21 Then
-                MessageBox.Show("Bust -" & bet)
-                picHide3.BringToFront()
-                btnRestart.BringToFront()
-                chips = chips - bet
-                lblChips.Text = "Chips: " & chips
-            End If
-            If total = 21 Then
-                MessageBox.Show("Blackjack! You win! +" & bet)
-                picHide3.BringToFront()
-                btnRestart.BringToFront()
-                chips = chips + bet
-                lblChips.Text = "Chips: " & chips
-            End If
+            SettleAt21OrOver()
         Else
             picHide1.BringToFront()
             picHide2.BringToFront()
