@@ -255,11 +255,7 @@ namespace Blackjack {
 							Invalidate();
 							// On surrender, half the bet is lost and half comes back, for example 12
 							// off the budget on a bet of 25. Integer division drops any odd unit.
-							UserBudget -= UserBet / 2;
-							if (UserBudget < 0) {
-								UserBet += (int)UserBudget;
-								UserBudget = 0;
-							}
+							LoseFromBudget(UserBet / 2);
 							UserLosses++;
 							DialogResult = MessageBox.Show("Play Again?",
 								"You Surrendered", MessageBoxButtons.YesNo,
@@ -554,6 +550,17 @@ namespace Blackjack {
 			}
 		}
 
+		// If the loss exceeds the budget, the bet is cut by the overdraw and the budget is
+		// clamped at zero. For example, a budget of 10 and a bet of 25 leave a bet of 10 and a
+		// budget of 0.
+		private void LoseFromBudget(int loss) {
+			UserBudget -= loss;
+			if (UserBudget < 0) {
+				UserBet += (int)UserBudget;
+				UserBudget = 0;
+			}
+		}
+
 		private void MenuGameBetClick(object sender, EventArgs e) {
 			BetFormNew();
 		}
@@ -572,11 +579,7 @@ namespace Blackjack {
 			// Quitting a hand before a third card costs half the bet, the same as a surrender.
 			// Any unfinished hand counts as a loss.
 			if (UserCard[2] == -1 && !Stand) {
-				UserBudget -= UserBet / 2;
-				if (UserBudget < 0) {
-					UserBet += (int)UserBudget;
-					UserBudget = 0;
-				}
+				LoseFromBudget(UserBet / 2);
 			}
 			if (!Stand) {
 				UserLosses++;
@@ -682,23 +685,12 @@ namespace Blackjack {
 			}
 			switch (outcome) {
 				case 0: { //player loses
-					UserBudget -= UserBet;
-					if (UserBudget < 0) {
-						// If the loss exceeds the budget, the bet is cut by the overdraw and the
-						// budget is clamped at zero. For example, a budget of 10 and a bet of 25
-						// leave a bet of 10 and a budget of 0.
-						UserBet += (int)UserBudget;
-						UserBudget = 0;
-					}
+					LoseFromBudget(UserBet);
 					UserLosses++;
 					break;
 				}
 				case 1: { //player busts
-					UserBudget -= UserBet;
-					if (UserBudget < 0) {
-						UserBet += (int)UserBudget;
-						UserBudget = 0;
-					}
+					LoseFromBudget(UserBet);
 					UserLosses++;
 					break;
 				}
