@@ -82,13 +82,16 @@ namespace BlackJack
 
                 int v = c.value;
 
-                if (c.counted && v < 10)
+                if (c.counted)
                 {
-                    count[v - 1]--;
-                }
-                else if (c.counted)
-                {
-                    count[9]--;
+                    if (v < 10)
+                    {
+                        count[v - 1]--;
+                    }
+                    else
+                    {
+                        count[9]--;
+                    }
                 }
                 c.counted = false;
 
