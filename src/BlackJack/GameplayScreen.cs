@@ -64,7 +64,6 @@ namespace BlackJack
 
         KeyboardState keyboardState = Keyboard.GetState();
         KeyboardState prevKeyState = Keyboard.GetState();
-        GamePadState gamePadState = GamePad.GetState(PlayerIndex.One);
         GamePadState prevGamePadState = GamePad.GetState(PlayerIndex.One);
 
         Hand player;
