@@ -180,6 +180,24 @@ public class BlackjackFormTests : IDisposable {
 	}
 
 	[Fact]
+	public void LostDoubleBeyondTheBudgetLeavesWhatWasHeldLessTwiceTheBet() {
+		BlackjackForm.UserBudget = 350;
+		Start("140");
+		Deck();
+		Rig(new[] { 36, 40 }, 20, new[] { 0, 1, 2, 3 }, 18);
+		Do(() => Deck(MouseButtons.Right), Press(DialogResult.Yes));
+		Assert.Equal(70, BlackjackForm.UserBet);
+		Assert.Equal(0, BlackjackForm.UserBudget);
+		// Losing all of it leads to the loan, whose bet is the next hand's.
+		Deck();
+		Rig(new[] { 36, 40 }, 20, new[] { 0, 1, 2, 3 }, 18);
+		Do(() => Deck(MouseButtons.Right), Press(DialogResult.Yes), Press(DialogResult.OK), Bet("25"));
+		Assert.Equal(new[] { "Bet", "Bust", "Bust", "Not Enough Money", "Bet" }, seen);
+		Assert.Equal(25, BlackjackForm.UserBet);
+		Assert.Equal(350, BlackjackForm.UserBudget);
+	}
+
+	[Fact]
 	public void LeftClickOnDealerSurrendersHalfTheBet() {
 		Start();
 		Deck();

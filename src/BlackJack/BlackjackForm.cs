@@ -12,6 +12,7 @@ namespace Blackjack {
 		public static int CardBack = 54;
 		public static int UserBet = 0;
 		private bool Stand = false;
+		private int DoubleStake = 0;
 		private byte DealerTotal = 0;
 		private byte UserTotal = 0;
 		private int[] DealerCard = { -1, -1, -1, -1, -1, -1, -1, -1, -1, -1 };
@@ -204,7 +205,8 @@ namespace Blackjack {
 							HitUser();
 						} else if (UserCard[1] >= 0 && UserCard[2] == -1
 							&& e.Button == MouseButtons.Right) {
-							//bitwise division and multiplication
+							//bitwise multiplication; UserStand takes the extra stake off again
+							DoubleStake = UserBet;
 							UserBet <<= 1;
 							// Cleared so the hit recounts the hand from zero.
 							UserTotal = 0;
@@ -216,7 +218,6 @@ namespace Blackjack {
 							if (DialogResult == DialogResult.None && UserCard[2] >= 0) {
 								UserStand();
 							}
-							UserBet >>= 1;
 							StaUserUpdate();
 						}
 					}
@@ -716,6 +717,11 @@ namespace Blackjack {
 					break;
 				}
 			}
+			// A double's extra stake comes off the settled bet before the result is shown, so
+			// that the next hand is played for the bet from before the double, or for what is
+			// left of it after a loss that the budget did not cover.
+			UserBet = Math.Max(UserBet - DoubleStake, 0);
+			DoubleStake = 0;
 			StaUserUpdate();
 			switch (outcome) {
 				case 0: { //player loses
