@@ -117,6 +117,21 @@ Public Class Form1Tests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub FileNew_CountsAFinishedHandOnce()
+        Play(Sub()
+                 f.MnuFileNew.PerformClick()
+                 f.btnHit.PerformClick()
+                 f.MnuFileNew.PerformClick()
+                 Assert.Equal("0", f.txtGames.Text)
+                 Bust()
+                 f.MnuFileNew.PerformClick()
+                 f.MnuFileNew.PerformClick()
+                 Assert.Equal("1", f.txtGames.Text)
+                 Assert.Equal(1, f.PubGames)
+             End Sub)
+    End Sub
+
     <Theory, InlineData(5), InlineData(10)>
     Public Sub GameType_FirstToEndsMatchAtThatManyLosses(n As Integer)
         Play(Sub()

@@ -613,8 +613,9 @@ Public Class form1
     ''' menus. Session totals such as PubGames and awards are kept.
     ''' </summary>
     Public Sub MnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuFileNew.Click
-        ' A hand that ended the match disabled Again, so it is counted here.
-        If btnNew.Visible Then btnClear_Click(sender, e)
+        ' A finished hand is counted here, as Again would count it: Again is enabled after it, or
+        ' hidden behind New when the hand ended the match.
+        If btnNew.Visible Or btnClear.Enabled Then btnClear_Click(sender, e)
         intace = 0
         lblLoser.Hide()
         lblBankrupt.Hide()
